@@ -2,6 +2,77 @@ Imports System.Math
 
 Public Class Form_Accur
 
+
+    ''' <summary>Cbx_Model index = Variable.Model numbering (_MODEL); mirrors Form_MeasRange literals.</summary>
+    Private Enum MODEL
+        M7580A = 0          'IM7580A
+        M7581 = 1           'IM7581
+        M7583 = 2           'IM7583
+        M7585 = 3           'IM7585
+        M7587 = 4           'IM7587
+        M4291B1 = 5         '_MODEL.IM3570 : 12 ranges (RangeVal_IM3570), 7 freq bands, "F2"
+        M4291B2 = 6         '_MODEL.IM3523 : no DC bias, no temp adj, "Rdc" without T, "F3"
+        IM3523 = 7          '_MODEL.IM3533   \ "F3", "Rdc - T";
+        IM3536 = 8          '_MODEL.IM353301  > 7, 8, 10 interchangeable except for the
+        M4291B1_ANA = 9     '_MODEL.IM3536 : 8 freq bands (TblZ_IM3536), up to 8 MHz, "F2"
+        IM3536_W01 = 10     '_MODEL.IM3590   / cable groups {6,7} / {8,10}
+    End Enum
+    ''' <summary>Cbx_Para index = MainParaStr order = ConvToZPH/ConvToPara para.</summary>
+    Private Enum MAIN_PARA
+        Z = 0
+        CS = 1
+        CP = 2
+        LS = 3
+        LP = 4
+        RDC = 5
+    End Enum
+    ''' <summary>Cbx_TempAdj (2 items); InitSetting selects 0 = no temperature correction.</summary>
+    Private Enum TEMP_ADJ
+        NOT_COEF = 0
+        COEF = 1
+    End Enum
+    ''' <summary>Cbx_DcBias (2 items); 0 = no bias (GetDCBiasCoef returns 1).</summary>
+    Private Enum DCBIAS__IM3536_W01
+        D0 = 0
+        D1 = 1
+    End Enum
+    ''' <summary>Passed as the MODEL argument of GetAllRangeStr2 (same literals as Form_MeasRange:
+    ''' 5 = IM3570 12-range labels, 6 = IM3523S 10-range labels). Must not be 0..4, else
+    ''' GetAllRangeStr2 returns Nothing and Items.AddRange throws.</summary>
+    Private Enum RANGE
+        _100ohm = 5
+        _300ohm = 6
+    End Enum
+    ''' <summary>Cbx_Range index in the IM3570 list (used for M4291B1).</summary>
+    Private Enum RMIN
+        R30kohm = 7         '= _RANGE_R_IM3570.R_30K
+        R1M = 9             '= _RANGE_R_IM3570.R_1M
+    End Enum
+    ''' <summary>R1M compared for M4291B1_ANA / other models (IM3523S list); R3kohm only for M4291B1 (IM3570 list).</summary>
+    Private Enum RMIN_3523
+        R3kohm = 5          '= _RANGE_R_IM3570.R_3K
+        R1M = 7             '= _RANGE_R_IM3523S.R_1M
+    End Enum
+    ''' <summary>Compared for M4291B2 / IM3523 (IM3523S list).</summary>
+    Private Enum RMIN_758X
+        R1M = 7             '= _RANGE_R_IM3523S.R_1M
+    End Enum
+    ''' <summary>CheckSettingRange (M4291B1_ANA only; its Cbx_Range shows the 10-entry IM3523S
+    ''' list). Ranges present in that list take their index; 3k/30k/300k/3M do not exist in it
+    ''' and get values outside 0..9 so they never match. Dead branch today (only models 0..4 offered).</summary>
+    Private Enum RMIN_W01
+        R100ohm = 3
+        R10kohm = 5
+        R100kohm = 6
+        R1Mohm = 7
+        R10Mohm = 8
+        R100Mohm = 9
+        R3kohm = 10
+        R30kohm = 11
+        R300kohm = 12
+        R3Mohm = 13
+    End Enum
+
     '■定数 
     Dim RangeVal_IM3570() As Double = _
         {0.1, 1, 10, 300, 1000, 3000, 10000, 30000, 100000, 1000000, 10000000, 100000000}

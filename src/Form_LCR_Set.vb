@@ -39,9 +39,9 @@ Public Class Form_LCR_Set
     ''' </summary>
     Private Sub InitAC()
         Select Case Variable.mode
-            Case Variable.MODE.LCR : InitAC_LCR()
+            Case Variable._MODE.LCR : InitAC_LCR()
 
-            Case Variable.MODE.TRANS : InitAC_Trans()
+            Case Variable._MODE.TRANSFORMER : InitAC_Trans()
         End Select
     End Sub
 
@@ -445,9 +445,9 @@ Public Class Form_LCR_Set
 
     Private Sub InitDC()
         Select Case Variable.mode
-            Case Variable.MODE.LCR : InitDC_LCR()
+            Case Variable._MODE.LCR : InitDC_LCR()
 
-            Case Variable.MODE.TRANS : InitDC_Trans()
+            Case Variable._MODE.TRANSFORMER : InitDC_Trans()
         End Select
     End Sub
 
@@ -814,7 +814,7 @@ Public Class Form_LCR_Set
     Private Sub InitFrame()
         Dim h As Integer
         Select Case Variable.mode
-            Case Variable.MODE.LCR
+            Case Variable._MODE.LCR
                 Select Case Variable.Model
                     Case Variable.LCR.IM3590
                         ' Keeps the designer gap between the two boxes. It is read before the AC
@@ -929,7 +929,7 @@ Public Class Form_LCR_Set
 
                 End Select
             ' In transformer mode the left column has five rows, giving 6. The DC box is hidden.
-            Case Variable.MODE.TRANS
+            Case Variable._MODE.TRANSFORMER
                 '*** Transformer ***
                 Gbx_LCR_set.Width = Lbl_LCR_SYNC_unit.Right + Lbl_LCR_FREQ.Left
                 Gbx_LCR_set.Height = (Lbl_LCR_LEVEL.Top - Lbl_LCR_FREQ.Top) * 6
@@ -1053,13 +1053,13 @@ Public Class Form_LCR_Set
                 Cbx_LCR_LEVEL.SelectedIndex = Variable.level
                 Lbl_LCR_LEVEL_unit.Text = Variable.levelunitStr(Variable.level)
                 Select Case Variable.level
-                    Case Variable.LEVEL.VOLT
+                    Case Variable._LEVEL.V
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_v, "0.#####")
 
-                    Case Variable.LEVEL.CURR
+                    Case Variable._LEVEL.CV
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_cv, "0.#####")
 
-                    Case Variable.LEVEL.CC
+                    Case Variable._LEVEL.CC
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_cc, "0.#####")
                 End Select
 
@@ -1077,21 +1077,21 @@ Public Class Form_LCR_Set
                 Cbx_LCR_LEVEL_dc.SelectedIndex = Variable.level_dc
                 Lbl_LCR_LEVEL_unit_dc.Text = Variable.levelunitStr(Variable.level_dc)
                 Select Case Variable.level_dc
-                    Case Variable.LEVEL.VOLT
+                    Case Variable._LEVEL.V
                         Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_v_dc, "0.#####")
 
-                    Case Variable.LEVEL.CURR
+                    Case Variable._LEVEL.CV
                         Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_cv_dc, "0.#####")
 
-                    Case Variable.LEVEL.CC
+                    Case Variable._LEVEL.CC
                         Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_cc_dc, "0.#####")
                 End Select
             Case Variable.LCR.IM7129
-                Cbx_LCR_LEVEL_dc.SelectedIndex = Variable.LEVEL.VOLT
+                Cbx_LCR_LEVEL_dc.SelectedIndex = Variable._LEVEL.V
                 Lbl_LCR_LEVEL_unit_dc.Text = "V"
                 Tbx_LCR_LEVEL_dc.Text = "1"
             Case Else
-                Cbx_LCR_LEVEL_dc.SelectedIndex = Variable.LEVEL.VOLT
+                Cbx_LCR_LEVEL_dc.SelectedIndex = Variable._LEVEL.V
                 Lbl_LCR_LEVEL_unit_dc.Text = "V"
                 Tbx_LCR_LEVEL_dc.Text = "2"
         End Select
@@ -1129,15 +1129,15 @@ Public Class Form_LCR_Set
                 ' the stored value.
                 Lbl_LCR_LIMIT_unit.Text = Variable.limitunitStr(Cbx_LCR_LEVEL.SelectedIndex)
                 Select Case Cbx_LCR_LEVEL.SelectedIndex
-                    Case Variable.LEVEL.VOLT
+                    Case Variable._LEVEL.V
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_v, "0.#####")
                         Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_i, "0.#####")
 
-                    Case Variable.LEVEL.CURR
+                    Case Variable._LEVEL.CV
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_cv, "0.#####")
                         Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_i, "0.#####")
 
-                    Case Variable.LEVEL.CC
+                    Case Variable._LEVEL.CC
                         Tbx_LCR_LEVEL.Text = Functions.ValueToString(Variable.level_cc, "0.#####")
                         Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_v, "0.#####")
                 End Select
@@ -1157,15 +1157,15 @@ Public Class Form_LCR_Set
         Lbl_LCR_LIMIT_unit_dc.Text = Variable.limitunitStr(Cbx_LCR_LEVEL_dc.SelectedIndex)
 
         Select Case Cbx_LCR_LEVEL_dc.SelectedIndex
-            Case Variable.LEVEL.VOLT
+            Case Variable._LEVEL.V
                 Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_v_dc, "0.#####")
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_i_dc, "0.#####")
 
-            Case Variable.LEVEL.CURR
+            Case Variable._LEVEL.CV
                 Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_cv_dc, "0.#####")
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_i_dc, "0.#####")
 
-            Case Variable.LEVEL.CC
+            Case Variable._LEVEL.CC
                 Tbx_LCR_LEVEL_dc.Text = Functions.ValueToString(Variable.level_cc_dc, "0.#####")
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_v_dc, "0.#####")
         End Select
@@ -1179,13 +1179,13 @@ Public Class Form_LCR_Set
     Private Sub InitLimit()
         Cbx_LCR_LIMIT.SelectedIndex = Variable.limit
         Select Case Variable.level
-            Case Variable.LEVEL.VOLT
+            Case Variable._LEVEL.V
                 Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_i, "0.#####")
 
-            Case Variable.LEVEL.CURR
+            Case Variable._LEVEL.CV
                 Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_i, "0.#####")
 
-            Case Variable.LEVEL.CC
+            Case Variable._LEVEL.CC
                 Tbx_LCR_LIMIT.Text = Functions.ValueToString(Variable.limit_v, "0.#####")
         End Select
         Select Case Cbx_LCR_LIMIT.SelectedIndex
@@ -1199,13 +1199,13 @@ Public Class Form_LCR_Set
     Private Sub InitLimit_dc()
         Cbx_LCR_LIMIT_dc.SelectedIndex = Variable.limit_dc
         Select Case Variable.level_dc
-            Case Variable.LEVEL.VOLT
+            Case Variable._LEVEL.V
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_i_dc, "0.#####")
 
-            Case Variable.LEVEL.CURR
+            Case Variable._LEVEL.CV
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_i_dc, "0.#####")
 
-            Case Variable.LEVEL.CC
+            Case Variable._LEVEL.CC
                 Tbx_LCR_LIMIT_dc.Text = Functions.ValueToString(Variable.limit_v_dc, "0.#####")
         End Select
         Select Case Cbx_LCR_LIMIT_dc.SelectedIndex
@@ -1473,7 +1473,7 @@ Public Class Form_LCR_Set
                 Variable_lib.SetDcBias(Cbx_LCR_DCBIAS.SelectedIndex)
                 ' Like the range check, this reads the stored state after SetDcBias, not the
                 ' combo.
-                If Variable.dc_bias = Variable.DC_BIAS_LEVEL.ON Then
+                If Variable.dc_bias = Variable._ON Then
                     Variable_lib.SetDcBiasLevel(Functions.StringToSingle(Tbx_LCR_DCBIAS.Text, bad))
                 End If
         End Select
@@ -1494,12 +1494,12 @@ Public Class Form_LCR_Set
         '--- sync ---
         Variable_lib.SetTrigSync(Cbx_LCR_SYNC.SelectedIndex)
         ' The sync time is sent only when the stored sync state reads ON after SetTrigSync.
-        If Variable.trig_sync = Variable.TRIG_Sync.ON Then
+        If Variable.trig_sync = Variable._ON Then
             Variable_lib.SetTrigSyncTime(Functions.StringToSingle(Tbx_LCR_SYNC_TIME.Text, bad))
         End If
 
         ' The DC group is hidden in transformer mode, so nothing from it is written then.
-        If Variable.mode = Variable.MODE.LCR Then
+        If Variable.mode = Variable._MODE.LCR Then
             '*** DC ***
             Select Case Variable.Model
                 Case Variable.LCR.IM7580, Variable.LCR.IM7581, Variable.LCR.IM7583, Variable.LCR.IM7585, Variable.LCR.IM7587

@@ -85,18 +85,38 @@ Module Variable
         IM3536
         IM3590
         OHTER
+        ' Aliases used by Variable_lib.vb (same values as above)
+        ZC7_IM7580A = IM7580A
+        ZC7_IM7581 = IM7581
+        ZC7_IM7583 = IM7583
+        ZC7_IM7585 = IM7585
+        ZC7_IM7587 = IM7587
+        ZC_IM3570 = IM3570
+        BT_IM3523 = IM3523
+        ZC_IM3533 = IM3533
+        ZC_IM353301 = IM353301
+        LC_IM3536 = IM3536
+        ZC_IM3590 = IM3590
+        NONE = OHTER
     End Enum
     '動作モード
     Enum _MODE
         LCR
         ANALYZER
         TRANSFORMER
+        ' Aliases: Variable_lib DCR = analyzer (paralabel_Ana_*), ANA = transformer (paralabel_Trans, :TRANS:PAR)
+        DCR = ANALYZER
+        ANA = TRANSFORMER
     End Enum
     '測定レベル
     Enum _LEVEL
         V = 0
         CV
         CC
+        ' Aliases used by Variable_lib.vb
+        VOLT = V
+        CVOLT = CV
+        CCURR = CC
     End Enum
     '測定レベル
     Enum _LEVEL_IM758X
@@ -110,6 +130,8 @@ Module Variable
         MED
         SLOW
         SLOW2
+        ' Alias used by Variable_lib.vb (speedStr(3) = SLOW2)
+        SLOWEST = SLOW2
     End Enum
     'パラメータ
     Enum PARAMETER
@@ -283,11 +305,18 @@ Module Variable
         SEQUENTIAL = 0
         REPEAT
         SSTEP
+        ' Aliases used by Variable_lib.vb (GetSweepTrig: sweeptrigStr(0)=SINGLE, (1)=CYCLE, (2)=MINISINGLE)
+        [SINGLE] = SEQUENTIAL
+        CYCLE = REPEAT
+        MINISINGLE = SSTEP
     End Enum
 
     Enum _SWEEPDRAW
         REAL = 0
         AFTER
+        ' Aliases used by Variable_lib.vb (GetDraw: sweepdrawStr(0)=CONT, (1)=STEP)
+        CONT = REAL
+        [STEP] = AFTER
     End Enum
     '分割スイープ種類
     Enum _SEGMENT_SWEEP
@@ -1001,4 +1030,119 @@ Module Variable
         ' ToRoundUp(-1.21, 1) gives -1.3.
         Return If(dValue > 0, System.Math.Ceiling(dValue * dCoef) / dCoef, System.Math.Floor(dValue * dCoef) / dCoef)
     End Function
+    ' ---- used by Variable_lib.vb ------------------------------------------------------
+    ''' <summary>OFF/ON stored in limit, range_auto, lo0, dc_bias, trig_sync, ... Index into onoffStr.</summary>
+    Enum _ONOFF
+        OFF = _OFF      '0 = onoffStr(0) "OFF"
+        [ON] = _ON      '1 = onoffStr(1) "ON"
+    End Enum
+    ''' <summary>Same meaning, used for temp_dc and meas_offset_dc (:DCR:TCOR, :DCR:ADJ).</summary>
+    Enum _OFFON
+        OFF = _OFF
+        [ON] = _ON
+    End Enum
+    ''' <summary>para() slot values (index into paracmd / paralabel tables).</summary>
+    Enum _PARAMETER
+        NONE = PARAMETER.OFF    '0: slot not used
+        Z_deg = PARAMETER.PH    '3: phase (deg), default 2nd parameter next to Z (=1)
+    End Enum
+    ''' <summary>Only InitBasicSetup writes Variable.wave; nothing reads it, so the value is free.</summary>
+    Enum _WAVE
+        TRI = 0
+    End Enum
+    ''' <summary>Only InitSweep writes Sweep.sub_source; nothing reads it.</summary>
+    Enum _SWEEPSUB
+        OFF = 0
+    End Enum
+    ''' <summary>Sweep.main_source for non-IM758X models = _SWEEP_MAIN / sweepmainStr order.</summary>
+    Enum _SWEEPMAIN
+        FREQ = _SWEEP_MAIN.FREQ     '0 Hz
+        ZTD = _SWEEP_MAIN.V         '1 V   (IM758X centre/span allowed for sources 0 and 1 only)
+        ZTR = _SWEEP_MAIN.CV        '2 V
+        ZTL = _SWEEP_MAIN.CC        '3 A   (defaults 0.5 mA .. 10 mA)
+        BUFF = _SWEEP_MAIN.DCBIAS   '4 V   (DC bias sweep, "source 4" in Form_Analyzer_Set)
+    End Enum
+    ''' <summary>Sweep.main_source / Sweep_IM758X index for IM758X = _SWEEP_MAIN_IM758X.</summary>
+    Enum _SWEEPMAIN_IM758X
+        FREQ = _SWEEP_MAIN_IM758X.FREQ  '0 MHz
+        TRAN = _SWEEP_MAIN_IM758X.P     '1 dBm (defaults -1 .. +1)
+        VOLT = _SWEEP_MAIN_IM758X.V     '2 mV  (defaults 0.399 .. 0.502 V)
+        CURR = _SWEEP_MAIN_IM758X.I     '3 mA  (defaults 7.97 .. 10.04 mA)
+    End Enum
+    ''' <summary>Sweep.sweep_set_mode = Tab_ANA_sweeppoint index passed to SetSweepPoint.</summary>
+    Enum _SWEEPSET
+        [STEP] = _SWEEPNOMMODE.START_STOP   '0 :LIST:STAR:STOP (+scale), tab 0
+        CENT = _SWEEPNOMMODE.CENTER_SPAN    '1 :LIST:CENT, tab 1
+        INTER = _SWEEPNOMMODE.START_STEP    '2 :LIST:STAR:STEP, tab 2
+        LIST = _SWEEPNOMMODE.INTERVAL       '3 :LIST:INT (point + interval), tab 3
+    End Enum
+    ''' <summary>segmentsweep = index into segmentsweepStr.</summary>
+    Enum _SEGMENTSWEEP
+        SEGOFF = _SEGMENT_SWEEP._OFF        '0
+        SEGON = _SEGMENT_SWEEP._ON          '1
+        SEGLIST = _SEGMENT_SWEEP._INTERVAL  '2
+    End Enum
+    ''' <summary>sweep1_scale = index into log_linStr.</summary>
+    Enum _GRAPHSCALE
+        LOG = LOG_LIN.LOG       '0
+        LIN = LOG_LIN.LINEAR    '1
+    End Enum
+    ''' <summary>line_freq_dc = index into LineFreqCmdStr.</summary>
+    Enum _LINEFREQ_DC
+        FIFTY = _LINE_FREQ.HZ_50    '0
+        SIXTY = _LINE_FREQ.HZ_60    '1
+    End Enum
+
+    ' ---- used by Form_Analyzer.vb -----------------------------------------------------
+    ''' <summary>Always used as the full set 0..4 (the IM758X family); IM7582 stands for IM7587.</summary>
+    Enum ModelIM758X
+        IM7580 = _MODEL.IM7580A
+        IM7581 = _MODEL.IM7581
+        IM7583 = _MODEL.IM7583
+        IM7585 = _MODEL.IM7585
+        IM7582 = _MODEL.IM7587
+    End Enum
+    ''' <summary>STEPINDEX = list/interval set mode (all points share one sweep value, X = step no.).</summary>
+    Enum SWEEPMODE
+        STEPINDEX = _SWEEPNOMMODE.INTERVAL  '3 = _SWEEPSET.LIST
+    End Enum
+    ''' <summary>IM758X sweep source = _SWEEP_MAIN_IM758X (FREQ /1e6, OSC as read, BIAS and ALC x1000).</summary>
+    Enum SWEEPSOURCE_IM758X
+        FREQ = _SWEEP_MAIN_IM758X.FREQ  '0 MHz
+        OSC = _SWEEP_MAIN_IM758X.P      '1 dBm
+        BIAS = _SWEEP_MAIN_IM758X.V     '2 mV
+        ALC = _SWEEP_MAIN_IM758X.I      '3 mA
+    End Enum
+
+    ' ---- used by Form_Analyzer_Set.vb (module-level constants, names do NOT match _MODEL) --
+    Public Const IM3536 As Integer = _MODEL.IM7580A     '0  (freq shown "F4" MHz)
+    Public Const IM3570 As Integer = _MODEL.IM7581      '1  (freq shown "F5" MHz)
+    Public Const IM3523 As Integer = _MODEL.IM7583      '2  \
+    Public Const IM3533 As Integer = _MODEL.IM7585      '3   > "F1" MHz; any permutation of 2..4
+    Public Const IM3536U As Integer = _MODEL.IM7587     '4  /
+    Public Const IMXX As Integer = _MODEL.IM353301      '8  FREQ source + start/stop tab only (cf. ForceANAset)
+    Public Const IMPXX As Integer = _MODEL.IM3570       '5  weak evidence (LowZ shown, source free)
+    Public Const IM3522 As Integer = _MODEL.IM3523      '6  no DC bias, no LowZ = Variable_lib's IM3523 exclusions
+
+    ' ---- used by Form_LCR_Set.vb (names do NOT match _MODEL; values from Form_LCR.vb twins) --
+    Enum LCR
+        IM7580 = _MODEL.IM7580A     '0 "F4" MHz
+        IM7581 = _MODEL.IM7581      '1 "F5" MHz
+        IM7583 = _MODEL.IM7583      '2 "F1" MHz
+        IM7585 = _MODEL.IM7585      '3
+        IM7587 = _MODEL.IM7587      '4
+        IM3590 = _MODEL.IM3570      '5 no SYNC, DC level/limit editable, DC delay, no line freq
+        IM3533 = _MODEL.IM3523      '6 no LOWZ, no DC bias, no DC LOWZ, no temp
+        IM7136 = _MODEL.IM3533      '7 \  "F3" Hz; only used together at Form_LCR_Set:1002,
+        IM3536 = _MODEL.IM353301    '8  > any permutation of 7, 8, 10 behaves the same
+        IM3570 = _MODEL.IM3590      '10/
+        IM7129 = _MODEL.IM3536      '9 DC ADJ, fixed DC level 1 V, no temp
+    End Enum
+    ''' <summary>Variable.level for IM758X = _LEVEL_IM758X / levelStr_IM758X / levelunitStr_IM758X.</summary>
+    Enum LEVEL_IM758X
+        POWER = _LEVEL_IM758X.P     '0 dBm
+        VOLT = _LEVEL_IM758X.V      '1 mV (x1000 in the form)
+        CURR = _LEVEL_IM758X.I      '2 mA (x1000 in the form)
+    End Enum
+
 End Module

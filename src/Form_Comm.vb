@@ -1,0 +1,3 @@
+Public Class Form_Comm
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class Form_CommTime
+    Inherits System.Windows.Forms.Form
+End Class

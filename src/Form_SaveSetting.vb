@@ -1,0 +1,3 @@
+Public Class Form_SaveSetting
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class Form_Version
+    Inherits System.Windows.Forms.Form
+End Class
