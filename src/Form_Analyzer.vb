@@ -1129,8 +1129,8 @@ Public Class Form_Analyzer
 
     'Save Button
     Private Sub Btn_ANA_save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ANA_save.Click
-        ' Index 0 chooses between saving the chart image and saving the list as CSV.
-        If Me.Tab_ANA.SelectedIndex = 0 Then
+        ' The graph tab chooses between saving the chart image and saving the list as CSV.
+        If Me.Tab_ANA.SelectedTab Is Me.TabPage1 Then
             Call SaveGraph()
         Else
             Call SaveList()
@@ -1743,7 +1743,7 @@ Public Class Form_Analyzer
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         ' Same behaviour as the Save button.
-        If Me.Tab_ANA.SelectedIndex = 0 Then
+        If Me.Tab_ANA.SelectedTab Is Me.TabPage1 Then
             Call SaveGraph()
         Else
             Call SaveList()
