@@ -304,6 +304,7 @@ L0:
             Form_CommTime.ShowDialog()
             Form_CommTime.Dispose()
             Communication.Close()
+            commtime = False
             Me.Visible = True
         Else : commtime = False
         End If
