@@ -123,6 +123,7 @@ Partial Class Form_CommTime
         '
         'Form_CommTime
         '
+        Me.Text = "Communication time test"
         Me.ClientSize = New System.Drawing.Size(376, 184)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label1)
@@ -141,7 +142,6 @@ Partial Class Form_CommTime
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Name = "Form_CommTime"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Communication time test"
         CType(Me.Nud_Count, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -58,6 +58,7 @@ Partial Class Form_SaveSetting
         '
         'Form_SaveSetting
         '
+        Me.Text = "Save settings"
         Me.ClientSize = New System.Drawing.Size(224, 92)
         Me.ControlBox = False
         Me.Controls.Add(Me.Btn_Exit)
@@ -69,7 +70,6 @@ Partial Class Form_SaveSetting
         Me.MinimizeBox = False
         Me.Name = "Form_SaveSetting"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Save settings"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
