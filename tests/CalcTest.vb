@@ -7,8 +7,6 @@ Public Class CalcTest
     ''' <summary>Opens form T through Form_Main's Tool menu handler, runs body on it, then its Exit.</summary>
     Private Shared Sub OpenFromMenu(Of T As Form)(handler As String, exitButton As String, body As Action(Of T))
         UiThread.Messages.Clear()
-        ' As the program's start-up does; Form_Main's Load reads it when the menu handler shows it again.
-        If Variable.defaultlang Is Nothing Then Variable.defaultlang = CultureInfo.CurrentUICulture.Name
         UiThread.Run(Sub()
                          Dim main As New Form_Main()
                          ' Closes the message boxes shown while body runs (the watcher running body is busy then).

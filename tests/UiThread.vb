@@ -15,6 +15,8 @@ Public Module UiThread
     ''' <summary>Runs body on the UI thread and waits; an exception in body is thrown here.</summary>
     Public Sub Run(body As Action)
         If worker Is Nothing Then
+            ' As the program's start-up does: Form_Main's Load reads it whenever a form shows it again.
+            Variable.defaultlang = Globalization.CultureInfo.CurrentUICulture.Name
             worker = New Thread(Sub()
                                     For Each a In work.GetConsumingEnumerable()
                                         a()
