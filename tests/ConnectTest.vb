@@ -1,7 +1,7 @@
 ''' <summary>Connecting over LAN from Form_Main to the instrument's stand-in (jobs 2 and 4).</summary>
 Public Class ConnectTest
 
-    Private Shared Function LanMain(port As String, Optional address As String = Instrument.Address) As Form_Main
+    Friend Shared Function LanMain(port As String, Optional address As String = Instrument.Address) As Form_Main
         defaultlang = "en-US"
         Dim main As New Form_Main()
         main.Show()
