@@ -12,6 +12,7 @@ Public Class FormsTest
         Dim saved = {Settings.Language, CStr(Settings.DecimalSymbol), CStr(Settings.Separator)}
         UiThread.Run(Sub()
                          Dim original = Thread.CurrentThread.CurrentCulture
+                         Variable.defaultlang = original.Name ' as the program's start-up sets it
                          Dim main As New Form_Main()
                          Try
                              For Each ok In {False, True}
@@ -56,6 +57,79 @@ Public Class FormsTest
                          main.Dispose()
                      End Sub)
         Assert.Equal("Impedance Analyzer Sample Application Version " & GetType(Form_Main).Assembly.GetName().Version.ToString(), shown)
+    End Sub
+
+    ' Command > Send arbitrary command: a query shows its reply, a set command whether it passed.
+    <Fact>
+    Public Sub CommShowsQueryReplyAndWhetherASetCommandPassed()
+        Dim replies As New List(Of String)
+        Using inst As New Instrument()
+            UiThread.Run(Sub()
+                             Variable.Communication = New Communication_LAN(3, 3, Net.IPAddress.Loopback, inst.Port)
+                             Variable.Communication.Open()
+                             Dim tm = UiThread.Watch(Of Form_Comm)(Function(f)
+                                                                       For Each c In {":FREQ 1000000", ":FREQ?", ":FREQ 1"}
+                                                                           f.Tbx_Command.Text = c
+                                                                           f.Btn_Send.PerformClick()
+                                                                           replies.Add(f.Tbx_Reply.Text)
+                                                                       Next
+                                                                       f.Btn_Exit.PerformClick()
+                                                                       Return True
+                                                                   End Function)
+                             Dim form As New Form_Comm()
+                             form.ShowDialog()
+                             form.Dispose()
+                             tm.Dispose()
+                             Variable.Communication.Close()
+                         End Sub)
+        End Using
+        Assert.Equal({"OK", "1000000", "Command error"}, replies)
+    End Sub
+
+    ' Tool > Communication time test through Form_Main: N round trips are timed, Stop ends a run
+    ' early, and afterwards the next connection reads the model again (commtime is reset).
+    <Fact>
+    Public Sub CommTimeTimesRoundTripsStopsEarlyAndNextConnectionReadsTheModel()
+        Dim done As String = Nothing
+        Dim average As String = Nothing
+        Dim stoppedAt As Integer
+        Dim model As Integer
+        Using inst As New Instrument()
+            UiThread.Run(Sub()
+                             Dim main As New Form_Main()
+                             main.Rbtn_LAN.Checked = True
+                             main.Tbx_LAN_address.Text = "127.0.0.1"
+                             main.Tbx_LAN_port.Text = inst.Port.ToString()
+                             Dim tm = UiThread.Watch(Of Form_CommTime)(Function(f)
+                                                                           f.Nud_Count.Value = 5
+                                                                           f.Btn_Start.PerformClick()
+                                                                           done = f.Tbx_Done.Text
+                                                                           average = f.Tbx_Average.Text
+                                                                           Dim stopper As New Windows.Forms.Timer With {.Interval = 200}
+                                                                           AddHandler stopper.Tick, Sub()
+                                                                                                        stopper.Stop()
+                                                                                                        f.Btn_Stop.PerformClick()
+                                                                                                    End Sub
+                                                                           stopper.Start()
+                                                                           f.Nud_Count.Value = 100000
+                                                                           f.Btn_Start.PerformClick()
+                                                                           stoppedAt = CInt(f.Tbx_Done.Text)
+                                                                           f.Btn_Exit.PerformClick()
+                                                                           Return True
+                                                                       End Function)
+                             UiThread.CallPrivate(main, "CommunicationTimeTestToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+                             tm.Dispose()
+                             Variable.Model = Variable._MODEL.NONE
+                             If CBool(UiThread.CallPrivate(main, "PortOpen")) Then Variable.Communication.Close()
+                             model = Variable.Model
+                             main.Dispose()
+                         End Sub)
+        End Using
+        Assert.Equal("5", done)
+        Assert.NotEqual("", average)
+        Assert.InRange(stoppedAt, 1, 99999)
+        Assert.False(Variable.commtime)
+        Assert.NotEqual(CInt(Variable._MODEL.NONE), model)
     End Sub
 
 End Class
