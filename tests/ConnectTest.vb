@@ -2,7 +2,6 @@
 Public Class ConnectTest
 
     Friend Shared Function LanMain(port As String, Optional address As String = Instrument.Address) As Form_Main
-        defaultlang = "en-US"
         Dim main As New Form_Main()
         main.Show()
         main.Rbtn_LAN.Checked = True

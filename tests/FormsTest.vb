@@ -12,7 +12,6 @@ Public Class FormsTest
         Dim saved = {Settings.Language, CStr(Settings.DecimalSymbol), CStr(Settings.Separator)}
         UiThread.Run(Sub()
                          Dim original = Thread.CurrentThread.CurrentCulture
-                         Variable.defaultlang = original.Name ' as the program's start-up sets it
                          Dim main As New Form_Main()
                          Try
                              For Each ok In {False, True}
