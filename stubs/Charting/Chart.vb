@@ -288,7 +288,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End If
             If text <> tipText Then
                 tipText = text
-                If text = "" Then tip.Hide(Me) Else tip.Show(text, Me, e.X + 12, e.Y + 12)
+                tip.SetToolTip(Me, text)
             End If
         End Sub
 
