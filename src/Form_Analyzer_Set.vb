@@ -1071,6 +1071,8 @@ Public Class Form_Analyzer_Set
     End Sub
 
     Private Sub Tab_ANA_sweeppoint_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tab_ANA_sweeppoint.SelectedIndexChanged
+        ' Mono raises this event when InitTab re-adds the first page, before a source is chosen.
+        If Cbx_ANA_Source.SelectedIndex < 0 Then Exit Sub
         InitSweepPointText()
         InitControlEnable()
 
