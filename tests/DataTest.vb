@@ -1,6 +1,7 @@
 Public Class DataTest
     Implements IDisposable
 
+    Private ReadOnly instrument As New Instrument()
     Private ReadOnly folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "datatest-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -8,17 +9,12 @@ Public Class DataTest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        instrument.Dispose()
         IO.Directory.Delete(folder, True)
     End Sub
 
-    Private Shared ReadOnly Property Port As Integer
-        Get
-            Return CInt(Environment.GetEnvironmentVariable("SIMPORT"))
-        End Get
-    End Property
-
     ''' <summary>Answers the next file dialog with path (Nothing: Cancel); closes message boxes until disposed.</summary>
-    Friend Shared Function AnswerFileDialog(path As String) As Windows.Forms.Timer
+    Private Shared Function AnswerFileDialog(path As String) As Windows.Forms.Timer
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         Dim answered = False
         Return UiThread.Watch(Of Form)(Function(f)
@@ -93,7 +89,7 @@ Public Class DataTest
         Dim lists As New List(Of String)
         If IO.Directory.Exists(Excel.Application.ScreenFolder) Then IO.Directory.Delete(Excel.Application.ScreenFolder, True)
         UiThread.Run(Sub()
-                         Connect(Port)
+                         Connect(instrument.Port)
                          For Each excelNew In {False, True}
                              Dim dlg = AnswerFileDialog(csv)
                              Dim pts = UiThread.Watch(Of Form_LCR_SweepPoint)(Function(p)
@@ -135,7 +131,7 @@ Public Class DataTest
         Dim csv = IO.Path.Combine(folder, "interval.csv")
         Dim f0 As Double
         UiThread.Run(Sub()
-                         Connect(Port)
+                         Connect(instrument.Port)
                          f0 = Variable.freq
                          Dim dlg = AnswerFileDialog(csv)
                          Dim before = -1
@@ -169,7 +165,7 @@ Public Class DataTest
         Dim csv = IO.Path.Combine(folder, "enter.csv")
         Dim f0 As Double
         UiThread.Run(Sub()
-                         Connect(Port)
+                         Connect(instrument.Port)
                          f0 = Variable.freq
                          Dim dlg = AnswerFileDialog(csv)
                          Dim rk = UiThread.Watch(Of Form_LCR_ReturnKey)(Function(f)
@@ -194,7 +190,7 @@ Public Class DataTest
     Public Sub SweepStopEndsAfterThePointUnderWayWithTheAbortMessage()
         Dim csv = IO.Path.Combine(folder, "stop.csv")
         UiThread.Run(Sub()
-                         Connect(Port)
+                         Connect(instrument.Port)
                          Dim dlg = AnswerFileDialog(csv)
                          Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
                                                                         f.Tbx_LCR_sweeppoint_list.Text = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4"
