@@ -12,7 +12,8 @@ Public Class LcrTest
 
     ''' <summary>
     ''' Form_Main's LCR button over LAN; use runs on Form_LCR once loaded, then the form is left by
-    ''' its Exit button (or File > Exit), message boxes being closed throughout. Returns whether Form_Main is visible again afterwards.
+    ''' its Exit button (or File > Exit), message boxes being closed throughout. Returns whether
+    ''' Form_Main is visible again afterwards.
     ''' </summary>
     Private Shared Function RunLcr(sim As Instrument, use As Action(Of Form_LCR), Optional byMenu As Boolean = False) As Boolean
         Dim visible As Boolean
@@ -38,14 +39,14 @@ Public Class LcrTest
         Return visible
     End Function
 
-    Private Shared Function Pump(until As Func(Of Boolean)) As Boolean
+    ''' <summary>Lets the UI thread run (timers tick) until the condition holds, at most 10 s.</summary>
+    Private Shared Sub Pump(until As Func(Of Boolean))
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do Until until() OrElse watch.Elapsed.TotalSeconds > 10
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
-        Return until()
-    End Function
+    End Sub
 
     ' Job 12: on load the panel shows the instrument's settings, the trigger is EXTERNAL and
     ' :MEAS:VAL is 18 while the form is open.
