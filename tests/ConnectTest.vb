@@ -21,6 +21,8 @@ Public Class ConnectTest
             UiThread.Run(Sub()
                              Dim main = LanMain(sim.Port.ToString())
                              Dim tm = UiThread.Watch(Of Form_Analyzer)(Function(f)
+                                                                           ' Load pumps messages while it waits for replies; its InitList names the sweep column last.
+                                                                           If Not f.Dgv_ANA.Columns(1).HeaderText.Contains("(") Then Return False
                                                                            shown = True
                                                                            f.Close()
                                                                            Return True

@@ -21,6 +21,7 @@ Public Class GpibTest
             UiThread.Run(Sub()
                              Dim main = GpibMain(sim.Port)
                              Dim tm = UiThread.Watch(Of Form_LCR)(Function(f)
+                                                                     If f.Tbx_LCR_TRIG.Text = "" Then Return False ' Load still running
                                                                      f.Btn_LCR_trig.PerformClick()
                                                                      shown = f.Tbx_LCR_para1.Text
                                                                      drained = Variable.Communication.DiscardReceive()
