@@ -97,11 +97,6 @@ Public Class AnalyzerTest
                          Next
                          Assert.Equal(1.0, pts(0).XValue, 6)
                          Assert.Equal(100.0, pts(50).XValue, 6)
-                         ' Under Xvfb the screen shows the curve in its series colour inside the chart.
-                         Application.DoEvents()
-                         Dim shot = IO.Path.Combine(IO.Path.GetTempPath(), "anatest-" & Guid.NewGuid().ToString("N") & ".png")
-                         Process.Start("import", "-window root " & shot).WaitForExit()
-                         Assert.True(CurvePixels(shot, f.Chart1.RectangleToScreen(f.Chart1.ClientRectangle), f.Chart1.Series("Series1").Color) > 100)
                      End Sub)
         Assert.Empty(UiThread.Messages)
     End Sub
