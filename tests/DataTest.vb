@@ -54,24 +54,6 @@ Public Class DataTest
         Assert.Equal({"""1,5"",""-2,25E-03"",V1.00,2024-01-02"}, IO.File.ReadAllLines(file2))
     End Sub
 
-    ''' <summary>Connects as Form_Main.PortOpen does and reads the settings as Form_LCR's load does.</summary>
-    Private Shared Sub Connect(port As Integer)
-        Variable.Communication = New Communication_LAN(3, 3, Net.IPAddress.Loopback, port)
-        Assert.True(Variable.Communication.Open())
-        Assert.True(SetModel())
-        Assert.True(GetTerminator())
-        Variable.mode = 0
-        CheckCommandErr()
-        SetDataFormat(0)
-        SetLongFormat(0)
-        SetHeader(0)
-        SetMode(modeStr(0))
-        SetMeasItem(0, 0, 0)
-        SyncLCRset()
-        SetTrig(1)
-        SetMeasVal("18")
-    End Sub
-
     ''' <summary>|Z| of the stand-in's part at f Hz.</summary>
     Private Shared Function ExpectedZ(f As Double) As Double
         Dim w = 2 * Math.PI * f
@@ -88,32 +70,30 @@ Public Class DataTest
         Dim csv = IO.Path.Combine(folder, "sweep.csv")
         Dim lists As New List(Of String)
         If IO.Directory.Exists(Excel.Application.ScreenFolder) Then IO.Directory.Delete(Excel.Application.ScreenFolder, True)
-        UiThread.Run(Sub()
-                         Connect(instrument.Port)
-                         For Each excelNew In {False, True}
-                             Dim dlg = AnswerFileDialog(csv)
-                             Dim pts = UiThread.Watch(Of Form_LCR_SweepPoint)(Function(p)
-                                                                                  p.Tbx_LCR_sweep_start.Text = "1"
-                                                                                  p.Tbx_LCR_sweep_stop.Text = "100"
-                                                                                  p.Nbx_LCR_sweep_num.Value = 5
-                                                                                  p.Cbx_LCR_sweep_scale.SelectedIndex = 0
-                                                                                  p.Btn_LCR_sweep_OK.PerformClick()
-                                                                                  Return True
-                                                                              End Function)
-                             Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
-                                                                            f.Btn_LCR_sweeppoint.PerformClick()
-                                                                            lists.Add(f.Tbx_LCR_sweeppoint_list.Text)
-                                                                            f.Cbx_LCR_set.Checked = True
-                                                                            f.Rbtn_LCR_excelnew.Checked = excelNew
-                                                                            f.Btn_LCR_measstart.PerformClick()
-                                                                            f.Btn_LCR_meascancel.PerformClick()
-                                                                            Return True
-                                                                        End Function)
-                             Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Sweep.ShowDialog()
-                             Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Sweep.Dispose()
-                             dlg.Dispose() : pts.Dispose() : sw.Dispose()
-                         Next
-                     End Sub)
+        LcrTest.RunLcr(instrument, Sub(lcr)
+                                       For Each excelNew In {False, True}
+                                           Dim dlg = AnswerFileDialog(csv)
+                                           Dim pts = UiThread.Watch(Of Form_LCR_SweepPoint)(Function(p)
+                                                                                                p.Tbx_LCR_sweep_start.Text = "1"
+                                                                                                p.Tbx_LCR_sweep_stop.Text = "100"
+                                                                                                p.Nbx_LCR_sweep_num.Value = 5
+                                                                                                p.Cbx_LCR_sweep_scale.SelectedIndex = 0
+                                                                                                p.Btn_LCR_sweep_OK.PerformClick()
+                                                                                                Return True
+                                                                                            End Function)
+                                           Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
+                                                                                          f.Btn_LCR_sweeppoint.PerformClick()
+                                                                                          lists.Add(f.Tbx_LCR_sweeppoint_list.Text)
+                                                                                          f.Cbx_LCR_set.Checked = True
+                                                                                          f.Rbtn_LCR_excelnew.Checked = excelNew
+                                                                                          f.Btn_LCR_measstart.PerformClick()
+                                                                                          f.Btn_LCR_meascancel.PerformClick()
+                                                                                          Return True
+                                                                                      End Function)
+                                           lcr.SweepMeasurementToolStripMenuItem.PerformClick()
+                                           dlg.Dispose() : pts.Dispose() : sw.Dispose()
+                                       Next
+                                   End Sub)
         Assert.Equal(String.Join(vbCrLf, {"1.0000", "3.1623", "10.000", "31.623", "100.00"}), lists(0))
         Dim book = IO.Directory.GetFiles(Excel.Application.ScreenFolder).Single()
         For Each rows In {DataRows(IO.File.ReadAllLines(csv), "Frequency", ","c), DataRows(IO.File.ReadAllLines(book), "Frequency", ControlChars.Tab)}
@@ -130,27 +110,25 @@ Public Class DataTest
     Public Sub IntervalTakesThreeReadingsASecondApart()
         Dim csv = IO.Path.Combine(folder, "interval.csv")
         Dim f0 As Double
-        UiThread.Run(Sub()
-                         Connect(instrument.Port)
-                         f0 = Variable.freq
-                         Dim dlg = AnswerFileDialog(csv)
-                         Dim before = -1
-                         Dim iv = UiThread.Watch(Of Form_LCR_Interval)(Function(f)
-                                                                           If before < 0 Then
-                                                                               before = UiThread.Messages.Count
-                                                                               f.Nbx_LCR_meascount.Value = 3
-                                                                               f.Nbx_LCR_time.Value = 1
-                                                                               f.Btn_LCR_measstart.PerformClick()
-                                                                               Return False
-                                                                           End If
-                                                                           If UiThread.Messages.Count = before Then Return False
-                                                                           f.Btn_LCR_meascancel.PerformClick()
-                                                                           Return True
-                                                                       End Function)
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Interval.ShowDialog()
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Interval.Dispose()
-                         dlg.Dispose() : iv.Dispose()
-                     End Sub)
+        LcrTest.RunLcr(instrument, Sub(lcr)
+                                       f0 = Variable.freq
+                                       Dim dlg = AnswerFileDialog(csv)
+                                       Dim before = -1
+                                       Dim iv = UiThread.Watch(Of Form_LCR_Interval)(Function(f)
+                                                                                         If before < 0 Then
+                                                                                             before = UiThread.Messages.Count
+                                                                                             f.Nbx_LCR_meascount.Value = 3
+                                                                                             f.Nbx_LCR_time.Value = 1
+                                                                                             f.Btn_LCR_measstart.PerformClick()
+                                                                                             Return False
+                                                                                         End If
+                                                                                         If UiThread.Messages.Count = before Then Return False
+                                                                                         f.Btn_LCR_meascancel.PerformClick()
+                                                                                         Return True
+                                                                                     End Function)
+                                       lcr.IntervalMeasurementToolStripMenuItem.PerformClick()
+                                       dlg.Dispose() : iv.Dispose()
+                                   End Sub)
         Assert.Equal(Global.ImpedanceAnalyzerSampleApplication.My.Resources.EndMeas, UiThread.Messages.Last())
         Dim rows = DataRows(IO.File.ReadAllLines(csv), "DATE,TIME", ","c)
         Assert.Equal(3, rows.Count)
@@ -164,22 +142,20 @@ Public Class DataTest
     Public Sub ReturnKeyWritesOneRowPerMeasureUntilStop()
         Dim csv = IO.Path.Combine(folder, "enter.csv")
         Dim f0 As Double
-        UiThread.Run(Sub()
-                         Connect(instrument.Port)
-                         f0 = Variable.freq
-                         Dim dlg = AnswerFileDialog(csv)
-                         Dim rk = UiThread.Watch(Of Form_LCR_ReturnKey)(Function(f)
-                                                                            f.Btn_LCR_measstart.PerformClick()
-                                                                            f.Btn_LCR_meas.PerformClick()
-                                                                            f.Btn_LCR_meas.PerformClick()
-                                                                            f.Btn_LCR_measstop.PerformClick()
-                                                                            f.Btn_LCR_meascancel.PerformClick()
-                                                                            Return True
-                                                                        End Function)
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_ReturnKey.ShowDialog()
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_ReturnKey.Dispose()
-                         dlg.Dispose() : rk.Dispose()
-                     End Sub)
+        LcrTest.RunLcr(instrument, Sub(lcr)
+                                       f0 = Variable.freq
+                                       Dim dlg = AnswerFileDialog(csv)
+                                       Dim rk = UiThread.Watch(Of Form_LCR_ReturnKey)(Function(f)
+                                                                                          f.Btn_LCR_measstart.PerformClick()
+                                                                                          f.Btn_LCR_meas.PerformClick()
+                                                                                          f.Btn_LCR_meas.PerformClick()
+                                                                                          f.Btn_LCR_measstop.PerformClick()
+                                                                                          f.Btn_LCR_meascancel.PerformClick()
+                                                                                          Return True
+                                                                                      End Function)
+                                       lcr.AcquirePressingEnterToolStripMenuItem.PerformClick()
+                                       dlg.Dispose() : rk.Dispose()
+                                   End Sub)
         Assert.Equal(Global.ImpedanceAnalyzerSampleApplication.My.Resources.EndMeas, UiThread.Messages.Last())
         Dim rows = DataRows(IO.File.ReadAllLines(csv), "DATE,TIME", ","c)
         Assert.Equal(2, rows.Count)
@@ -189,25 +165,23 @@ Public Class DataTest
     <Fact>
     Public Sub SweepStopEndsTheRunEarlyWithTheAbortMessage()
         Dim csv = IO.Path.Combine(folder, "stop.csv")
-        UiThread.Run(Sub()
-                         Connect(instrument.Port)
-                         Dim dlg = AnswerFileDialog(csv)
-                         Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
-                                                                        f.Tbx_LCR_sweeppoint_list.Text = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4"
-                                                                        f.Nbx_LCR_time_point.Value = 1
-                                                                        f.Btn_LCR_measstart.PerformClick()
-                                                                        f.Btn_LCR_meascancel.PerformClick()
-                                                                        Return True
-                                                                    End Function)
-                         Dim stopper = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
-                                                                             If f.Pgb_LCR_meas.Value < 2 Then Return False
-                                                                             f.Btn_LCR_measstop.PerformClick()
-                                                                             Return True
-                                                                         End Function)
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Sweep.ShowDialog()
-                         Global.ImpedanceAnalyzerSampleApplication.My.MyProject.Forms.Form_LCR_Sweep.Dispose()
-                         dlg.Dispose() : sw.Dispose() : stopper.Dispose()
-                     End Sub)
+        LcrTest.RunLcr(instrument, Sub(lcr)
+                                       Dim dlg = AnswerFileDialog(csv)
+                                       Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
+                                                                                      f.Tbx_LCR_sweeppoint_list.Text = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4"
+                                                                                      f.Nbx_LCR_time_point.Value = 1
+                                                                                      f.Btn_LCR_measstart.PerformClick()
+                                                                                      f.Btn_LCR_meascancel.PerformClick()
+                                                                                      Return True
+                                                                                  End Function)
+                                       Dim stopper = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
+                                                                                           If f.Pgb_LCR_meas.Value < 2 Then Return False
+                                                                                           f.Btn_LCR_measstop.PerformClick()
+                                                                                           Return True
+                                                                                       End Function)
+                                       lcr.SweepMeasurementToolStripMenuItem.PerformClick()
+                                       dlg.Dispose() : sw.Dispose() : stopper.Dispose()
+                                   End Sub)
         Assert.Equal(Global.ImpedanceAnalyzerSampleApplication.My.Resources.AbortMeas, UiThread.Messages.Last())
         ' Stop lands in the DoEvents after point 2 or in the point delay, which lets point 3 run.
         Dim points = DataRows(IO.File.ReadAllLines(csv), "Frequency", ","c).Select(Function(r) r(0)).ToList()

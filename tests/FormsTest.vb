@@ -58,31 +58,34 @@ Public Class FormsTest
         Assert.Equal("Impedance Analyzer Sample Application Version " & GetType(Form_Main).Assembly.GetName().Version.ToString(), shown)
     End Sub
 
-    ' Command > Send arbitrary command: a query shows its reply, a set command whether it passed.
+    ' Command > Send arbitrary command from Form_LCR: a query shows its reply, a set command whether
+    ' it passed; Form_LCR is hidden meanwhile and afterwards measures at the frequency set.
     <Fact>
     Public Sub CommShowsQueryReplyAndWhetherASetCommandPassed()
         Dim replies As New List(Of String)
+        Dim hidden As Boolean, shown As Boolean, z As String = Nothing
         Using inst As New Instrument()
-            UiThread.Run(Sub()
-                             Variable.Communication = New Communication_LAN(3, 3, Net.IPAddress.Loopback, inst.Port)
-                             Variable.Communication.Open()
-                             Dim tm = UiThread.Watch(Of Form_Comm)(Function(f)
-                                                                       For Each c In {":FREQ 1000000", ":FREQ?", ":FREQ 1"}
-                                                                           f.Tbx_Command.Text = c
-                                                                           f.Btn_Send.PerformClick()
-                                                                           replies.Add(f.Tbx_Reply.Text)
-                                                                       Next
-                                                                       f.Btn_Exit.PerformClick()
-                                                                       Return True
-                                                                   End Function)
-                             Dim form As New Form_Comm()
-                             form.ShowDialog()
-                             form.Dispose()
-                             tm.Dispose()
-                             Variable.Communication.Close()
-                         End Sub)
+            LcrTest.RunLcr(inst, Sub(lcr)
+                                     Dim tm = UiThread.Watch(Of Form_Comm)(Function(f)
+                                                                               hidden = Not lcr.Visible
+                                                                               For Each c In {":FREQ 2500000", ":FREQ?", ":FREQ 1"}
+                                                                                   f.Tbx_Command.Text = c
+                                                                                   f.Btn_Send.PerformClick()
+                                                                                   replies.Add(f.Tbx_Reply.Text)
+                                                                               Next
+                                                                               f.Btn_Exit.PerformClick()
+                                                                               Return True
+                                                                           End Function)
+                                     lcr.SendArbitraryCommandToolStripMenuItem.PerformClick()
+                                     tm.Dispose()
+                                     shown = lcr.Visible
+                                     lcr.Btn_LCR_trig.PerformClick()
+                                     z = lcr.Tbx_LCR_para1.Text
+                                 End Sub)
         End Using
-        Assert.Equal({"OK", "1000000", "Command error"}, replies)
+        Assert.Equal({"OK", "2500000", "Command error"}, replies)
+        Assert.True(hidden AndAlso shown)
+        Assert.Equal("6.36604kohm", z)
     End Sub
 
     ' Tool > Communication time test through Form_Main: N round trips are timed, Stop ends a run

@@ -15,14 +15,10 @@ Public Class LcrTest
     ''' its Exit button (or File > Exit), message boxes being closed throughout. Returns whether
     ''' Form_Main is visible again afterwards.
     ''' </summary>
-    Private Shared Function RunLcr(sim As Instrument, use As Action(Of Form_LCR), Optional byMenu As Boolean = False) As Boolean
+    Friend Shared Function RunLcr(sim As Instrument, use As Action(Of Form_LCR), Optional byMenu As Boolean = False) As Boolean
         Dim visible As Boolean
         UiThread.Run(Sub()
-                         Dim main As New Form_Main()
-                         main.Show()
-                         main.Rbtn_LAN.Checked = True
-                         main.Tbx_LAN_address.Text = Instrument.Address
-                         main.Tbx_LAN_port.Text = sim.Port.ToString()
+                         Dim main = ConnectTest.LanMain(sim.Port.ToString())
                          Dim tm = UiThread.Watch(Of Form_LCR)(Function(f)
                                                                   If f.Tbx_LCR_TRIG.Text = "" Then Return False
                                                                   use(f)
