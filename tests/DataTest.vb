@@ -16,13 +16,21 @@ Public Class DataTest
     ''' <summary>Answers the next file dialog with path (Nothing: Cancel); closes message boxes until disposed.</summary>
     Friend Shared Function AnswerFileDialog(path As String) As Windows.Forms.Timer
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim answered = False
+        Dim answered As Form = Nothing, waited As Integer = 0
         Return UiThread.Watch(Of Form)(Function(f)
-                                           If answered OrElse f.GetType().Name <> "DialogForm" Then Return False
-                                           answered = True
+                                           If f.GetType().Name <> "DialogForm" Then Return False
+                                           ' One dialog is answered; again only if it is still open a second later (the answer did not take).
+                                           If answered IsNot Nothing Then
+                                               If f IsNot answered Then Return False
+                                               waited += 1
+                                               If waited < 20 Then Return False
+                                           End If
+                                           answered = f : waited = 0
                                            Dim owner = f.GetType().GetField("owner", flags).GetValue(f)
                                            If path IsNot Nothing Then DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(owner), ComboBox).Text = path
-                                           DirectCast(GetType(FileDialog).GetField(If(path Is Nothing, "cancelButton", "openSaveButton"), flags).GetValue(owner), Button).PerformClick()
+                                           Dim button = DirectCast(GetType(FileDialog).GetField(If(path Is Nothing, "cancelButton", "openSaveButton"), flags).GetValue(owner), Button)
+                                           ' Clicked after this tick, so a message box the dialog shows is closed by a later tick.
+                                           f.BeginInvoke(New Action(AddressOf button.PerformClick))
                                            Return False
                                        End Function)
     End Function

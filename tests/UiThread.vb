@@ -17,6 +17,8 @@ Public Module UiThread
         If worker Is Nothing Then
             ' As the program's start-up does: Form_Main's Load reads it whenever a form shows it again.
             Variable.defaultlang = Globalization.CultureInfo.CurrentUICulture.Name
+            ' Mono's file dialogs remember their last folder here; one that is gone makes them refuse every name.
+            IO.File.Delete(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "mwf_config"))
             worker = New Thread(Sub()
                                     For Each a In work.GetConsumingEnumerable()
                                         a()
