@@ -49,10 +49,7 @@ Public Class ConnectTest
     Public Sub PortOpenRefusesBadAddressClosedPortAndOtherModels()
         Dim results As New List(Of Boolean)
         Dim texts As New List(Of String)
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim closedPort As String = CType(probe.LocalEndpoint, Net.IPEndPoint).Port.ToString()
-        probe.Stop()
+        Dim closedPort As String = Instrument.FreePort().ToString()
         Using sim As New Instrument("IM3570")
             For Each target In {({"127.0.0.300", "5025"}), ({Instrument.Address, closedPort}), ({Instrument.Address, sim.Port.ToString()})}
                 Dim before As Integer = UiThread.Messages.Count

@@ -43,10 +43,7 @@ Public Class GpibTest
     ' A GPIB device that does not answer: the open fails and the connection error is shown.
     <Fact>
     Public Sub GpibDeviceThatDoesNotAnswerFailsTheOpen()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim closedPort As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
+        Dim closedPort As Integer = Instrument.FreePort()
         Dim opened As Boolean = True
         Dim before As Integer = UiThread.Messages.Count
         UiThread.Run(Sub()

@@ -10,10 +10,7 @@ Public Class Instrument
     Private ReadOnly server As Process
 
     Public Sub New(Optional model As String = "IM7581")
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-        probe.Stop()
+        Port = FreePort()
         Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Simulator.exe")
         Dim args As String = Port & " --model " & model
         Dim info As New ProcessStartInfo(exe, args) With {.UseShellExecute = False}
@@ -31,6 +28,14 @@ Public Class Instrument
             End Try
         Loop
     End Sub
+
+    ''' <summary>A loopback port nobody listens on now.</summary>
+    Friend Shared Function FreePort() As Integer
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not server.HasExited Then server.Kill()
