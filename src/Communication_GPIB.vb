@@ -172,6 +172,12 @@ Public Class Communication_GPIB
                 readBuffer = GPIBDevice.ReadByteArray(toRead)
                 readSize = GPIBDevice.LastCount
 
+                If readSize = 0 Then
+                    StopSendAndReceive = True
+                    result = False
+                    Exit Do
+                End If
+
                 For i = 0 To readSize - 1
                     Buffer(index + i) = readBuffer(i)
                 Next
@@ -217,10 +223,9 @@ Public Class Communication_GPIB
 
             'Checks the status flag
             status = GPIBDevice.GetCurrentStatus()
-            ' Only these two exact status values count as the normal end of draining. Any other
-            ' value, including either one combined with other flags, shows the message and returns
-            ' False.
-            If status <> &H4000 And status <> &H100 Then
+            ' A status with the timeout flag set, or exactly &H100, counts as the normal end of
+            ' draining. Any other value shows the message and returns False.
+            If (status And &H4000) = 0 And status <> &H100 Then
                 'An error other than timeout occurred
                 MessageBox.Show(ex.Message, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 result = False

@@ -76,7 +76,7 @@ Namespace NationalInstruments.NI4882
                 _LastCount = stream.Read(buffer, 0, count)
             Catch ex As IO.IOException
                 _LastCount = 0
-                status = GpibStatusFlags.Timeout
+                status = GpibStatusFlags.Error Or GpibStatusFlags.Timeout Or GpibStatusFlags.IOComplete
                 Throw New TimeoutException("GPIB timeout", ex)
             End Try
             status = GpibStatusFlags.IOComplete
