@@ -67,6 +67,9 @@ Public Class Communication_LAN
 
         Try
             'A send operation that does not complete within 1000ms throws a SocketException
+            If TcpClient IsNot Nothing Then
+                TcpClient.Close()
+            End If
             TcpClient = New TcpClient()
             ' Disables Nagle coalescing so short command strings go out immediately instead of
             ' waiting to be batched.
@@ -79,6 +82,9 @@ Public Class Communication_LAN
             result = True
 
         Catch ex As Exception
+            If TcpClient IsNot Nothing Then
+                TcpClient.Close()
+            End If
             MessageBox.Show(ex.Message, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             result = False
         End Try
@@ -92,11 +98,9 @@ Public Class Communication_LAN
         Dim result As Boolean = True
 
         Try
-            ' Close is skipped when already disconnected. Calling this before Open finds TcpClient
+            ' Close releases the client even when already disconnected. Calling this before Open finds TcpClient
             ' Nothing, which is caught and reported as False.
-            If TcpClient.Connected = True Then
-                TcpClient.Close()
-            End If
+            TcpClient.Close()
             result = True
 
         Catch ex As Exception
@@ -153,7 +157,7 @@ Public Class Communication_LAN
                 ' waiting.
                 If TcpClient.GetStream().DataAvailable = True Then
                     readSize = TcpClient.GetStream().Read(readBuffer, 0, readBuffer.Length)
-                    Buffer = Encoding.Default.GetString(readBuffer).Substring(0, readSize)
+                    Buffer = Encoding.Default.GetString(readBuffer, 0, readSize)
                 End If
                 result = True
             Else
@@ -186,6 +190,11 @@ Public Class Communication_LAN
                     ' Read returns whatever has arrived, up to toRead, and writes straight into
                     ' Buffer at index. Buffer must already have room for Length bytes.
                     readSize = TcpClient.GetStream().Read(Buffer, index, toRead)
+                    If readSize = 0 AndAlso toRead > 0 Then
+                        StopSendAndReceive = True
+                        result = False
+                        Exit Try
+                    End If
                 Else
                     StopSendAndReceive = True
                     result = False
