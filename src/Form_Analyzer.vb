@@ -1177,17 +1177,17 @@ Public Class Form_Analyzer
 
     'スイープ測定値取得
     Private Function GetMeasureData() As Boolean
-        ' Clears the previous sweep before reading, so stale values never mix with new ones.
-        Call InitSweepMeas()
-
         Dim receivedata As String = ""
-        Variable.sweepcount = 0
 
         ' 測定データを取得
         Dim ret As Boolean = Variable_lib.GetMeasure(receivedata)
         If Not ret Then
             Return False
         End If
+
+        ' Clears the previous sweep once the read has succeeded, so stale values never mix with new ones.
+        Call InitSweepMeas()
+        Variable.sweepcount = 0
 
         ' The response is split on commas only, and every field is parsed by position.
         Dim strsplit() As String = receivedata.Split(","c)
@@ -1233,32 +1233,32 @@ Public Class Form_Analyzer
                     ' on how many slots are set. For example, with only para(0) and para(2) set,
                     ' each point takes three fields ("point,p1,p3") and point k starts at field
                     ' 3k. A slot set to 0 sends no field and is stored as zero.
-                    If Variable.para(0) <> 0 Then
+                    If Variable.para(0) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para1 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
                         Variable.SweepMeas(i).para1 = 0.0F
                     End If
-                    If Variable.para(1) <> 0 Then
+                    If Variable.para(1) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para2 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
                         Variable.SweepMeas(i).para2 = 0.0F
                     End If
-                    If Variable.para(2) <> 0 Then
+                    If Variable.para(2) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para3 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
                         Variable.SweepMeas(i).para3 = 0.0F
                     End If
-                    If Variable.para(3) <> 0 Then
+                    If Variable.para(3) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para4 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
                         Variable.SweepMeas(i).para4 = 0.0F
                     End If
                 Case Else
-                    If Variable.para(0) <> 0 Then
+                    If Variable.para(0) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para1 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
@@ -1267,7 +1267,7 @@ Public Class Form_Analyzer
                     ' On models outside IM758X, the second value read comes from slot para(2) but
                     ' is stored in SweepMeas.para2. Every later step on these models (plot, list,
                     ' CSV, negative check index 1) reads it from para2.
-                    If Variable.para(2) <> 0 Then
+                    If Variable.para(2) <> 0 AndAlso idx < strsplit.Length Then
                         Variable.SweepMeas(i).para2 = Functions.StringToDouble(strsplit(idx), ret)
                         idx = idx + 1
                     Else
