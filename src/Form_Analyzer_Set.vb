@@ -109,7 +109,7 @@ Public Class Form_Analyzer_Set
                 Lbl_ANA_Para4.Visible = False
                 Cbx_ANA_Parameter4.Visible = False
 
-                Cbx_ANA_Source.Enabled = True
+                Cbx_ANA_Source.Enabled = (Variable.Model <> Variable.IMXX)
 
                 Lbl_ANA_DRAW.Visible = True
                 Cbx_ANA_Draw.Visible = True
