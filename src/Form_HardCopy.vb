@@ -153,13 +153,14 @@ Public Class Form_HardCopy
 
                 ' The file is created only after the full receive succeeds, so a failed transfer
                 ' leaves no file. FileMode.Create overwrites an existing file.
-                Dim stmData As FileStream = New FileStream(dialog.FileName, FileMode.Create, FileAccess.Write)
+                Dim stmData As FileStream = Nothing
                 Try
+                    stmData = New FileStream(dialog.FileName, FileMode.Create, FileAccess.Write)
                     ' Write the data to the file.
                     stmData.Write(ReceiveBinary, 0, TotalReceiveLength - StringLength)
                 Catch ex As Exception
                     MessageBox.Show(My.Resources.ErrFileWrite, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    stmData.Close()
+                    If stmData IsNot Nothing Then stmData.Close()
                     ' Jumping skips the success message, and the stream is closed here because the
                     ' later Close is bypassed.
                     GoTo ExitProcess
