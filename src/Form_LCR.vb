@@ -1483,7 +1483,7 @@ Partial Public Class Form_LCR
                         If measval.Length > startcountridx Then
                             For i = 0 To maxidx
                                 '測定項目がoffならなし
-                                If para(i) = 0 Then
+                                If para(i) = 0 OrElse startcountridx >= measval.Length Then
                                     Value(i) = ""
                                 Else
                                     Value(i) = ConvertMeasureValue(measval(0), measval(startcountridx), para(i), bRes)
@@ -1515,7 +1515,7 @@ Partial Public Class Form_LCR
                         If measval.Length > startcountridx Then
                             For i = 0 To maxidx
                                 '測定項目がoffならなし
-                                If para(i) = 0 Then
+                                If para(i) = 0 OrElse startcountridx >= measval.Length Then
                                     Value(i) = ""
                                 Else
                                     Select Case para(i)
@@ -1564,7 +1564,7 @@ Partial Public Class Form_LCR
                         If measval.Length > startcountridx Then
                             For i = 0 To maxidx
                                 '測定項目がoffならなし
-                                If para(i) = 0 Then
+                                If para(i) = 0 OrElse startcountridx >= measval.Length Then
                                     Value(i) = ""
                                 Else
                                     If para(i) = 16 Then
