@@ -444,11 +444,16 @@ TrgExitLoop:
                 ret_str += ret_val
                 'モニター値
                 If Cbx_LCR_moni.Checked = True Then
-                    Communication.SendAndReceive(":MONI?", ret_val, 5000L, True)
-                    ret_str += "," + ret_val
+                    If Communication.SendAndReceive(":MONI?", ret_val, 5000L, True) = False Then
+                        flag_str = 2
+                    Else
+                        ret_str += "," + ret_val
+                    End If
                 End If
                 '書込み
-                If OutputStreamLine(ret_str) = False Then
+                If flag_str <> 0 Then
+                    ' The row is not written when the monitor query failed.
+                ElseIf OutputStreamLine(ret_str) = False Then
                     flag_str = 1
                 Else
                     ' This lets the Stop button and timer ticks run between readings. It is how
