@@ -151,7 +151,10 @@ Public Class Form_LCR_ReturnKey
         ' 波形モニタ参照  
         If Cbx_LCR_moni.Checked = True Then
             ' 波形モニタデータ参照  
-            Variable.Communication.SendAndReceive(":MONI?", acbyte, 5000, True)
+            result = Variable.Communication.SendAndReceive(":MONI?", acbyte, 5000, True)
+            If result = False Then
+                Return result
+            End If
             ' Monitor values go after the parameters, in the same order as the header columns
             ' added in OutputHeader.
             datastr = datastr & "," & acbyte
