@@ -1375,6 +1375,8 @@ Public Class Form_LCR_Set
 
     Private Sub InitTemp()
         Cbx_LCR_TEMP_dc.SelectedIndex = Variable.temp_dc
+        Tbx_LCR_BASE_dc.Enabled = (Cbx_LCR_TEMP_dc.SelectedIndex = 1)
+        Tbx_LCR_COEF_dc.Enabled = (Cbx_LCR_TEMP_dc.SelectedIndex = 1)
     End Sub
 
     ''' <summary>
