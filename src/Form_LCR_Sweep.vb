@@ -143,6 +143,7 @@ Public Class Form_LCR_Sweep
         Dim listString As String
         Dim pointList As ArrayList = New ArrayList
         Dim i As Integer
+        Dim FlagConv As Boolean
 
         ' The trailing vbCrLf ensures the last line is terminated. Splitting on vbCr leaves a vbLf
         ' at the front of later pieces, which is stripped below. Example: "1", CRLF, "2" gives
@@ -155,9 +156,13 @@ Public Class Form_LCR_Sweep
             point(i) = point(i).Replace(vbCr, "")
             point(i) = point(i).Replace(vbLf, "")
 
-            ' Only empty lines are dropped, so a line of spaces still counts as a point. If
-            ' nothing remains, Setpoint returns False.
-            If point(i) <> "" Then pointList.Add(point(i))
+            ' Only empty lines are dropped; a line that does not convert to a number makes
+            ' Setpoint return False. If nothing remains, Setpoint returns False.
+            If point(i) <> "" Then
+                StringToDouble(point(i), FlagConv)
+                If Not FlagConv Then Return False
+                pointList.Add(point(i))
+            End If
         Next
         System.Array.Clear(point, 0, point.Length)
         point = pointList.ToArray(GetType(System.String))

@@ -170,12 +170,17 @@ Public Class DataTest
         Assert.All(rows, Sub(r) Assert.InRange(Double.Parse(r(3), Globalization.CultureInfo.InvariantCulture) / ExpectedZ(f0), 0.999, 1.001))
     End Sub
 
+    ' A point list with a line of spaces is refused before any file opens; Stop ends a run early.
     <Fact>
     Public Sub SweepStopEndsTheRunEarlyWithTheAbortMessage()
         Dim csv = IO.Path.Combine(folder, "stop.csv")
+        Dim refused As String = Nothing
         LcrTest.RunLcr(instrument, Sub(lcr)
                                        Dim dlg = AnswerFileDialog(csv)
                                        Dim sw = UiThread.Watch(Of Form_LCR_Sweep)(Function(f)
+                                                                                      f.Tbx_LCR_sweeppoint_list.Text = "1" & vbCrLf & "   "
+                                                                                      f.Btn_LCR_measstart.PerformClick()
+                                                                                      refused = UiThread.Messages.Last()
                                                                                       f.Tbx_LCR_sweeppoint_list.Text = "1" & vbCrLf & "2" & vbCrLf & "3" & vbCrLf & "4"
                                                                                       f.Nbx_LCR_time_point.Value = 1
                                                                                       f.Btn_LCR_measstart.PerformClick()
@@ -190,6 +195,7 @@ Public Class DataTest
                                        lcr.SweepMeasurementToolStripMenuItem.PerformClick()
                                        dlg.Dispose() : sw.Dispose() : stopper.Dispose()
                                    End Sub)
+        Assert.Equal(Global.ImpedanceAnalyzerSampleApplication.My.Resources.PointErr, refused)
         Assert.Equal(Global.ImpedanceAnalyzerSampleApplication.My.Resources.AbortMeas, UiThread.Messages.Last())
         ' Stop lands in the DoEvents after point 2 or in the point delay, which lets point 3 run.
         Dim points = DataRows(IO.File.ReadAllLines(csv), "Frequency", ","c).Select(Function(r) r(0)).ToList()
