@@ -117,14 +117,20 @@ Public Class Form_LoadSetting
             If savetype(ii) = 0 Then
                 Continue For
             ElseIf savetype(ii) = 1 Then ' full-save
-                LoadSetting(CommonSettingData(ii))
+                If Not LoadSetting(CommonSettingData(ii)) Then
+                    validFlag = False
+                End If
                 If Not LoadSetting(AdjustSettingData(ii)) Then
+                    validFlag = False
                 End If
             ElseIf savetype(ii) = 2 Then ' simple-save
                 If Not LoadSetting(CommonSettingData(ii)) Then
+                    validFlag = False
                 End If
             ElseIf savetype(ii) = 3 Then ' offset-save
-                LoadSetting(AdjustSettingData(ii))
+                If Not LoadSetting(AdjustSettingData(ii)) Then
+                    validFlag = False
+                End If
             End If
 
             ' Each panel's settings are stored in slot ii under its saved type and name. :PRESet
