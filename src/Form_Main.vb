@@ -288,6 +288,7 @@ L0:
                 Communication.Close()
                 Me.Visible = True
             Else : MessageBox.Show(My.Resources.ConnectModel, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Communication.Close()
             End If
         End If
     End Sub
