@@ -91,8 +91,10 @@ Public Class Functions
             ' This pulls the port name out of the caption, e.g. a caption ending in "(COM3)" gives
             ' "COM3". IgnoreCase lets "com3" match too, and the key keeps the caption's casing.
             Dim ComPortRegex As New Regex("COM\d+", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-            Dim PortsClass As New ManagementClass("Win32_PNPEntity")
-            For Each ManagementObj As ManagementObject In PortsClass.GetInstances()
+            Using PortsClass As New ManagementClass("Win32_PNPEntity")
+            Using PortsCollection As ManagementObjectCollection = PortsClass.GetInstances()
+            For Each ManagementObj As ManagementObject In PortsCollection
+                Using ManagementObj
                 ' Or, not OrElse, so DeviceID is tested even for entities the class test already
                 ' rejects. An exception from either test ends the scan through the Catch with an
                 ' empty result.
@@ -110,7 +112,10 @@ Public Class Functions
                         SerialPortsDictionary.Add(MatchsComPort.Value, DirectCast(ManagementObj.GetPropertyValue("DeviceID"), String))
                     End If
                 End If
+                End Using
             Next
+            End Using
+            End Using
         Catch ex As Exception
             ' ディクショナリのクリアーだけ
             SerialPortsDictionary.Clear()
@@ -126,9 +131,11 @@ Public Class Functions
             ' ディクショナリのクリア
             USBDevicesDictionary.Clear()
 
-            Dim PortsClass As New ManagementClass("Win32_PNPEntity")
+            Using PortsClass As New ManagementClass("Win32_PNPEntity")
+            Using PortsCollection As ManagementObjectCollection = PortsClass.GetInstances()
             Dim ImpedanceAnalyzerRegEx As New Regex("108F")
-            For Each ManagementObj As ManagementObject In PortsClass.GetInstances()
+            For Each ManagementObj As ManagementObject In PortsCollection
+                Using ManagementObj
                 ' Same class test as EnumSerialPorts with the DeviceID test inverted, so only
                 ' "108F" devices are kept.
                 If (String.Compare(DirectCast(ManagementObj.GetPropertyValue("ClassGuid"), String), "{4D36E978-E325-11CE-BFC1-08002BE10318}", True) <> 0) Or _
@@ -140,7 +147,10 @@ Public Class Functions
                 ' the Catch turns into an empty result.
                 USBDevicesDictionary.Add(DirectCast(ManagementObj.GetPropertyValue("DeviceID"), String), _
                                          DirectCast(ManagementObj.GetPropertyValue("Caption"), String))
+                End Using
             Next
+            End Using
+            End Using
         Catch ex As Exception
             ' ディクショナリのクリアーだけ
             USBDevicesDictionary.Clear()
@@ -312,7 +322,7 @@ Public Class Functions
 
     ' 値が等しい（計算誤差範囲内）
     Public Shared Function IsEqual(ByVal Value1 As Single, ByVal Value2 As Single) As Boolean
-        Return Math.Abs(Value1 - Value2) <= 0.0000000000000001F
+        Return Math.Abs(Value1 - Value2) <= Math.Max(0.0000000000000001F, Math.Max(Math.Abs(Value1), Math.Abs(Value2)) * 1.1920929E-07F)
     End Function
 
     ' 角度（度）から角度（ラジアン）に変換。
