@@ -21,7 +21,7 @@ Public Class InitialFile
         ByVal lpFileName As String) As Integer
     End Function
 
-    <DllImport("KERNEL32.DLL", EntryPoint:="WritePrivateProfileString")>
+    <DllImport("KERNEL32.DLL", EntryPoint:="WritePrivateProfileString", CharSet:=CharSet.Auto)>
     Private Shared Function WritePrivateProfileString(ByVal lpAppName As String, _
        ByVal lpKeyName As String, _
        ByVal lpString As String, _
@@ -155,7 +155,7 @@ Public Class InitialFile
         Lines = RetBuf.TrimEnd(CChar(vbNullChar)).Split(CChar(vbNullChar))
 
         For Each Line As String In Lines
-            Values = Line.Split(CChar("="))
+            Values = Line.Split(New Char() {CChar("=")}, 2)
 
             ' Entries without '=' are dropped, so an empty or missing section gives an empty list.
             ' Keys and values are not trimmed.
