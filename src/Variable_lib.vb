@@ -689,7 +689,7 @@ Module Variable_lib
                         Variable.Sweep_IM758X(source).sweep1_start = 100000
                         Variable.Sweep_IM758X(source).sweep1_stop = 300000000.0
                         Variable.Sweep_IM758X(source).sweep1_scale = Variable._GRAPHSCALE.LOG
-                        Variable.Sweep_IM758X(source).sweep2_center = 150500000.0
+                        Variable.Sweep_IM758X(source).sweep2_center = 150050000.0
                         ' The span is 300000000 - 100000 = 299900000 and the step is 299900000 /
                         ' 200 = 1499500.
                         Variable.Sweep_IM758X(source).sweep2_span = 299900000.0
@@ -4697,14 +4697,15 @@ Module Variable_lib
         ' A new Forms timer is created on each call. Its Tick event is delivered through the UI
         ' message loop, so the Application.DoEvents below is what lets ticks arrive. Without
         ' DoEvents, waitcount would never drop and the loop would not end.
-        waittmr = New System.Windows.Forms.Timer
-        AddHandler waittmr.Tick, AddressOf waittmr_Tick
-        waittmr.Interval = 100
+        Dim tmr As New System.Windows.Forms.Timer
+        waittmr = tmr
+        AddHandler tmr.Tick, AddressOf waittmr_Tick
+        tmr.Interval = 100
         ' Each tick is 100 ms, so the wait lasts Sec * 10 ticks: Sec = 3 gives 30 ticks, about 3
         ' s. A Sec of 0 or less ends the loop on its first pass.
         waitcount = Sec * 10
         flag_tmrcont = True
-        waittmr.Start()
+        tmr.Start()
 
         ' The loop ends when the count runs out or when TmrStop clears flag_tmrcont. DoEvents also
         ' lets other UI events run during the wait, including handlers that call back into this
@@ -4720,7 +4721,9 @@ Module Variable_lib
             End If
             Application.DoEvents()
         Loop
-        waittmr.Stop()
+        tmr.Stop()
+        RemoveHandler tmr.Tick, AddressOf waittmr_Tick
+        tmr.Dispose()
     End Sub
 
     ''' <summary>

@@ -127,6 +127,19 @@ Public Class AnalyzerTest
         Assert.Empty(UiThread.Messages)
     End Sub
 
+    ' Every model's frequency defaults put the centre midway between start and stop.
+    <Fact>
+    Public Sub FrequencySweepDefaultsCentreBetweenStartAndStop()
+        Dim saved = Variable.Model
+        For Each m In {Variable._MODEL.ZC7_IM7580A, Variable._MODEL.ZC7_IM7581, Variable._MODEL.ZC7_IM7583, Variable._MODEL.ZC7_IM7585, Variable._MODEL.ZC7_IM7587}
+            Variable.Model = m
+            Variable_lib.InitSweepPoint(Variable._SWEEPMAIN_IM758X.FREQ)
+            Dim d = Variable.Sweep_IM758X(Variable._SWEEPMAIN_IM758X.FREQ)
+            Assert.Equal((d.sweep1_start + d.sweep1_stop) / 2, d.sweep2_center)
+        Next
+        Variable.Model = saved
+    End Sub
+
     ' The graph tab saves the chart as the chosen image type, the list tab (Save As) the CSV; with
     ' segment sweep on the graph tab is gone and Save writes the list.
     <Fact>
