@@ -1736,7 +1736,11 @@ Public Class Form_Analyzer
                 Case 4
                     i = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png
             End Select
-            Chart1.SaveImage(FileName, i)
+            Try
+                Chart1.SaveImage(FileName, i)
+            Catch ex As Exception
+                MessageBox.Show(My.Resources.ErrFileWrite, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End Try
         End If
 
     End Sub
