@@ -131,7 +131,7 @@ Public Class Form_Accur
     Const INIT_TEMP_COEF As Double = 3930.0
 
     ''' <summary>
-    ''' Each table is indexed as (row from GetRangeIndex, column from Varilable_lib2.GetFreqIndex,
+    ''' Each table is indexed as (row from GetRangeIndex, column from Variable_lib.GetFreqIndex,
     ''' _A or _B). Rows run opposite to RangeVal because of the RangeIndex maps. A pair of -1.0
     ''' marks a range and frequency that has no figure; GetBasicAccuracy reports it as
     ''' ErrFreqOrRange and returns -1. This table has 12 rows and 7 columns, so it must match
@@ -875,7 +875,7 @@ Public Class Form_Accur
         End If
         Call GetSetting()
 
-        ret = Varilable_lib2.ConvToZPH( _
+        ret = Variable_lib.ConvToZPH( _
             g_Z, g_PH, g_MeasMain, g_MeasSub, g_Para, CDbl(g_Freq))
         If Not ret Then
             Me.Btn_Calc.Enabled = True
@@ -935,25 +935,25 @@ Public Class Form_Accur
 
                     ' The extreme values come from converting all four corners of the Z and phase
                     ' intervals. Any ConvToPara failure ends the calculation without a message.
-                    ret = Varilable_lib2.ConvToPara( _
+                    ret = Variable_lib.ConvToPara( _
                     g_Zmin, g_PHmin, minmaxvalue(0), minmaxvalue_sub(0), g_Para, g_Freq)
                     If Not ret Then
                         Me.Btn_Calc.Enabled = True
                         Exit Sub
                     End If
-                    ret = Varilable_lib2.ConvToPara( _
+                    ret = Variable_lib.ConvToPara( _
                     g_Zmin, g_PHmax, minmaxvalue(1), minmaxvalue_sub(1), g_Para, g_Freq)
                     If Not ret Then
                         Me.Btn_Calc.Enabled = True
                         Exit Sub
                     End If
-                    ret = Varilable_lib2.ConvToPara( _
+                    ret = Variable_lib.ConvToPara( _
                     g_Zmax, g_PHmin, minmaxvalue(2), minmaxvalue_sub(2), g_Para, g_Freq)
                     If Not ret Then
                         Me.Btn_Calc.Enabled = True
                         Exit Sub
                     End If
-                    ret = Varilable_lib2.ConvToPara( _
+                    ret = Variable_lib.ConvToPara( _
                     g_Zmax, g_PHmax, minmaxvalue(3), minmaxvalue_sub(3), g_Para, g_Freq)
                     If Not ret Then
                         Me.Btn_Calc.Enabled = True
@@ -1052,25 +1052,25 @@ Public Class Form_Accur
             ' interval spreads the corners.
             ret = GetMaxMinValue(accur_ph, False)
 
-            ret = Varilable_lib2.ConvToPara( _
+            ret = Variable_lib.ConvToPara( _
                          g_Zmin, g_PHmin, minmaxvalue(0), minmaxvalue_sub(0), g_Para, g_Freq)
             If Not ret Then
                 Me.Btn_Calc.Enabled = True
                 Exit Sub
             End If
-            ret = Varilable_lib2.ConvToPara( _
+            ret = Variable_lib.ConvToPara( _
                          g_Zmin, g_PHmax, minmaxvalue(1), minmaxvalue_sub(1), g_Para, g_Freq)
             If Not ret Then
                 Me.Btn_Calc.Enabled = True
                 Exit Sub
             End If
-            ret = Varilable_lib2.ConvToPara( _
+            ret = Variable_lib.ConvToPara( _
                          g_Zmax, g_PHmin, minmaxvalue(2), minmaxvalue_sub(2), g_Para, g_Freq)
             If Not ret Then
                 Me.Btn_Calc.Enabled = True
                 Exit Sub
             End If
-            ret = Varilable_lib2.ConvToPara( _
+            ret = Variable_lib.ConvToPara( _
                          g_Zmax, g_PHmax, minmaxvalue(3), minmaxvalue_sub(3), g_Para, g_Freq)
             If Not ret Then
                 Me.Btn_Calc.Enabled = True
@@ -1231,7 +1231,7 @@ Public Class Form_Accur
         Dim freqindex As Integer
 
         'ここでは全ての組み合わせを指定するとする。 
-        freqindex = Varilable_lib2.GetFreqIndex(g_Freq, Cbx_Model.SelectedIndex)
+        freqindex = Variable_lib.GetFreqIndex(g_Freq, Cbx_Model.SelectedIndex)
         rangeindex = Me.GetRangeIndex()
         If bZ = True Then
             Select Case g_Model
@@ -1261,7 +1261,7 @@ Public Class Form_Accur
         Dim freqindex As Integer
 
         'ここでは全ての組み合わせを指定するとする。 
-        freqindex = Varilable_lib2.GetFreqIndex(g_Freq, Cbx_Model.SelectedIndex)
+        freqindex = Variable_lib.GetFreqIndex(g_Freq, Cbx_Model.SelectedIndex)
         rangeindex = Me.GetRangeIndex()
         If bZ = True Then
             Select Case g_Model
@@ -1727,7 +1727,7 @@ Public Class Form_Accur
             Exit Sub
         End If
 
-        ret = Varilable_lib2.ConvToZPH2( _
+        ret = Variable_lib.ConvToZPH2( _
             dtemp, dtemp2, CDbl(Functions.StringToDouble(Tbx_ParaMain.Text, bstemp)), _
             Cbx_Para.SelectedIndex, CDbl(Functions.StringToDouble(Tbx_Freq.Text, bstemp)))
         If ret Then

@@ -4,7 +4,7 @@
 ''' stored value is the one the instrument reports. Getters update Variable only when the query
 ''' succeeds. Every failure shows a message box and does not raise an exception.
 ''' </summary>
-Module Variable_lib
+Partial Module Variable_lib
     'Timer declaration
     Public waittmr As System.Windows.Forms.Timer
     ''' <summary>

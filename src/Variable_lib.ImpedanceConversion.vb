@@ -1,4 +1,4 @@
-Module Varilable_lib2
+Partial Module Variable_lib
 
     ' インピーダンス測定の位相定数
     Public Const PHASE_R As Double = 0   '抵抗
