@@ -1,6 +1,6 @@
 Imports System.Windows.Forms.DataVisualization.Charting
 
-''' <summary>Analyzer mode (jobs 22-29) against the instrument stand-in, through Form_Main's LAN connection.</summary>
+''' <summary>Analyzer mode against the instrument stand-in, through Form_Main's LAN connection.</summary>
 Public Class AnalyzerTest
 
     Private ReadOnly folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "anatest-" & Guid.NewGuid().ToString("N"))).FullName

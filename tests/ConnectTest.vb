@@ -1,4 +1,4 @@
-''' <summary>Connecting over LAN from Form_Main to the instrument's stand-in (jobs 2 and 4).</summary>
+''' <summary>Connecting over LAN from Form_Main to the instrument's stand-in.</summary>
 Public Class ConnectTest
 
     Friend Shared Function LanMain(port As String, Optional address As String = Instrument.Address) As Form_Main

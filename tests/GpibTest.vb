@@ -1,4 +1,4 @@
-''' <summary>Connecting over GPIB (the NI-488.2 stand-in in stubs/NI4882) from Form_Main (job 2).</summary>
+''' <summary>Connecting over GPIB (the NI-488.2 stand-in in stubs/NI4882) from Form_Main.</summary>
 Public Class GpibTest
 
     Private Shared Function GpibMain(port As Integer) As Form_Main

@@ -1,4 +1,4 @@
-''' <summary>Tool > Hard copy over LAN (job 32).</summary>
+''' <summary>Tool > Hard copy over LAN.</summary>
 Public Class HardCopyTest
 
     ''' <summary>Asks the stand-in directly for its hard copy and returns the image bytes of the #-block.</summary>

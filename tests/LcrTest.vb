@@ -1,4 +1,4 @@
-''' <summary>LCR mode (jobs 12-16, 21): Form_LCR opened from Form_Main over LAN to the instrument's stand-in.</summary>
+''' <summary>LCR mode: Form_LCR opened from Form_Main over LAN to the instrument's stand-in.</summary>
 Public Class LcrTest
 
     ''' <summary>Sends command lines to the stand-in on a connection of its own; returns the reply to the last query.</summary>
@@ -44,7 +44,7 @@ Public Class LcrTest
         Loop
     End Sub
 
-    ' Job 12: on load the panel shows the instrument's settings, the trigger is EXTERNAL and
+    ' On load the panel shows the instrument's settings, the trigger is EXTERNAL and
     ' :MEAS:VAL is 18 while the form is open.
     <Fact>
     Public Sub LoadShowsTheInstrumentSettings()
@@ -64,7 +64,7 @@ Public Class LcrTest
         Assert.Empty(UiThread.Messages.Skip(before))
     End Sub
 
-    ' Job 21: File > Exit brings Form_Main back and restores :MEAS:VAL.
+    ' File > Exit brings Form_Main back and restores :MEAS:VAL.
     <Fact>
     Public Sub ExitRestoresMeasValAndShowsFormMain()
         Using sim As New Instrument("IM7581")
@@ -74,7 +74,7 @@ Public Class LcrTest
         End Using
     End Sub
 
-    ' Job 13: a parameter button opens Form_LCR_Parameter; OK sends PAR1..PAR4 and the buttons follow.
+    ' A parameter button opens Form_LCR_Parameter; OK sends PAR1..PAR4 and the buttons follow.
     <Fact>
     Public Sub ParameterDialogSendsParAndRelabelsButtons()
         Dim labels As String = Nothing, sent As String = Nothing
@@ -96,7 +96,7 @@ Public Class LcrTest
         Assert.Equal("Z|LS|PHASE|CS", sent)
     End Sub
 
-    ' Job 14: Setting's OK sends the new conditions; the panel shows the values read back.
+    ' Setting's OK sends the new conditions; the panel shows the values read back.
     <Fact>
     Public Sub SettingDialogSendsConditionsAndPanelShowsThem()
         Dim panel As String = Nothing
@@ -126,7 +126,7 @@ Public Class LcrTest
         Assert.Empty(UiThread.Messages.Skip(before))
     End Sub
 
-    ' Job 15: TRIG shows each non-OFF parameter with its unit; Z and phase follow the stand-in's
+    ' TRIG shows each non-OFF parameter with its unit; Z and phase follow the stand-in's
     ' series R-L-C (5 ohm, 10 nH, 10 pF) from 1 MHz to 100 MHz.
     <Fact>
     Public Sub TrigShowsZAndPhaseOfTheSeriesRlcAtTwoFrequencies()
@@ -151,7 +151,7 @@ Public Class LcrTest
         Assert.Equal(expected, shown)
     End Sub
 
-    ' Job 16: Measure > Start test measurement measures repeatedly (a frequency changed on the
+    ' Measure > Start test measurement measures repeatedly (a frequency changed on the
     ' instrument shows without TRIG) until Stop, which re-enables the controls.
     <Fact>
     Public Sub TestMeasurementRepeatsUntilStopped()
