@@ -238,7 +238,7 @@ Public MustInherit Class Communication_Base
                 End If
 
                 'Checks the timeout
-                If Timeout <> &H3B9AC9FF Then
+                If Timeout <> TimeoutForever Then
                     If watch.ElapsedMilliseconds >= Timeout Then
                         If ShowTimeoutError = True Then
                             MessageBox.Show(My.Resources.Timeout, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -438,13 +438,13 @@ TrgExitLoop:
             flag_str = 2
         Else
             '計測データ受信
-            If Communication.SendAndReceive(":MEAS?", ret_val, 999999999L, True) = False Then
+            If Communication.SendAndReceive(":MEAS?", ret_val, TimeoutForever, True) = False Then
                 flag_str = 2
             Else
                 ret_str += ret_val
                 'モニター値
                 If Cbx_LCR_moni.Checked = True Then
-                    If Communication.SendAndReceive(":MONI?", ret_val, 5000L, True) = False Then
+                    If Communication.SendAndReceive(":MONI?", ret_val, TimeoutDefault, True) = False Then
                         flag_str = 2
                     Else
                         ret_str += "," + ret_val

@@ -139,7 +139,7 @@ Public Class Form_LCR_ReturnKey
         End If
 
         ' データメモリ参照  
-        result = Variable.Communication.SendAndReceive(":MEAS?", acbyte, 999999999, True)
+        result = Variable.Communication.SendAndReceive(":MEAS?", acbyte, TimeoutForever, True)
         If result = False Then
             Return result
         End If
@@ -151,7 +151,7 @@ Public Class Form_LCR_ReturnKey
         ' 波形モニタ参照  
         If Cbx_LCR_moni.Checked = True Then
             ' 波形モニタデータ参照  
-            result = Variable.Communication.SendAndReceive(":MONI?", acbyte, 5000, True)
+            result = Variable.Communication.SendAndReceive(":MONI?", acbyte, TimeoutDefault, True)
             If result = False Then
                 Return result
             End If

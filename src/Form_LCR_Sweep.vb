@@ -307,9 +307,9 @@ Public Class Form_LCR_Sweep
                 Exit For
             End If
 
-            ' This timeout is far longer than the 5000 used for the other queries, so a slow
-            ' measurement is not reported as a failure.
-            flag = Communication.SendAndReceive(":MEAS?", strtemp, 999999999, True)
+            ' This timeout is far longer than the TimeoutDefault used for the other queries, so a
+            ' slow measurement is not reported as a failure.
+            flag = Communication.SendAndReceive(":MEAS?", strtemp, TimeoutForever, True)
             If Not flag Then
                 ret = 2
                 Exit For
@@ -317,7 +317,7 @@ Public Class Form_LCR_Sweep
             str = str & strtemp
 
             If Cbx_LCR_moni.Checked Then
-                flag = Communication.SendAndReceive(":MONI?", strtemp, 5000, True)
+                flag = Communication.SendAndReceive(":MONI?", strtemp, TimeoutDefault, True)
 
                 If Not flag Then
                     ret = 2
@@ -376,7 +376,7 @@ Public Class Form_LCR_Sweep
         Dim tempStr As String = ""
         Dim str() As String
 
-        If Communication.SendAndReceive("*IDN?", tempStr, 5000, True) Then
+        If Communication.SendAndReceive("*IDN?", tempStr, TimeoutDefault, True) Then
             str = Split(tempStr, ",")
             OutputStreamLine("MODEL," & str(1))
             If Model <> 5 Then

@@ -145,7 +145,7 @@ Public Class Form_LoadSetting
         Communication.Send(":MODE CONT")
         For ii = 1 To PanelNum
             If savetype(ii) = 1 Or savetype(ii) = 2 Then
-                If Communication.SendAndReceive(":CONT:EXEC? " & ValueToString(ii, "D"), activeStatus, 5000, True) Then
+                If Communication.SendAndReceive(":CONT:EXEC? " & ValueToString(ii, "D"), activeStatus, TimeoutDefault, True) Then
                     If activeStatus = "ON" Then
                         Communication.Send(":CONT:EXEC " & ValueToString(ii, "D") & ",OFF")
                         activeCount += 1

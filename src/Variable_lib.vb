@@ -95,7 +95,7 @@ Partial Module Variable_lib
 
         ' TerminatorType is set to 3 before the terminator query is sent.
         Communication.TerminatorType = 3
-        BoolRtn = Communication.SendAndReceive(":TRAN:TERM?", val, 5000, True)
+        BoolRtn = Communication.SendAndReceive(":TRAN:TERM?", val, TimeoutDefault, True)
         If BoolRtn = True Then
             ' On interface type 1 (LAN) a reply of "0" selects terminator type 2 and any other
             ' reply selects 0. On any other interface "0" selects 0 and any other reply selects 1.
@@ -131,9 +131,9 @@ Partial Module Variable_lib
     Public Function GetMeasure(ByRef val As String) As Boolean
         Dim BoolRtn As Boolean = False
 
-        ' The timeout argument is far larger than the 5000 that the setting queries pass, so this
-        ' call waits much longer for a reply.
-        BoolRtn = Communication.SendAndReceive(":MEAS?", val, 999999999, True)
+        ' The timeout argument is far larger than the TimeoutDefault that the setting queries
+        ' pass, so this call waits much longer for a reply.
+        BoolRtn = Communication.SendAndReceive(":MEAS?", val, TimeoutForever, True)
 
         Return BoolRtn
     End Function
@@ -150,7 +150,7 @@ Partial Module Variable_lib
         Dim BoolRtn As Boolean = True
         Dim mdlwd As String = ""
 
-        BoolRtn = Communication.SendAndReceive("*IDN?", mdlwd, 5000, True)
+        BoolRtn = Communication.SendAndReceive("*IDN?", mdlwd, TimeoutDefault, True)
         If BoolRtn = True Then
             If mdlwd.IndexOf("IM3570") >= 0 Then
                 Variable.Model = Variable._MODEL.ZC_IM3570
@@ -348,7 +348,7 @@ Partial Module Variable_lib
         Dim modeval As String = ""
 
         'Execute the queue command.
-        Communication.SendAndReceive(":MODE?", modeval, 5000, True)
+        Communication.SendAndReceive(":MODE?", modeval, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then ' No error
             ' Set the grouding area mode.
@@ -1109,28 +1109,28 @@ Partial Module Variable_lib
             Case Variable._MODEL.LC_IM3536
                 ' Array.IndexOf returns -1 for a reply that is not in the table, so an unknown
                 ' reply stores -1 in para. val is reused for each of the four queries.
-                Communication.SendAndReceive("PAR1?", val, 5000, True)
+                Communication.SendAndReceive("PAR1?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(0) = Array.IndexOf(paracmd_IM3536, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara1, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR2?", val, 5000, True)
+                Communication.SendAndReceive("PAR2?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(1) = Array.IndexOf(paracmd_IM3536, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara2, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR3?", val, 5000, True)
+                Communication.SendAndReceive("PAR3?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(2) = Array.IndexOf(paracmd_IM3536, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara3, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR4?", val, 5000, True)
+                Communication.SendAndReceive("PAR4?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(3) = Array.IndexOf(paracmd_IM3536, val)
@@ -1138,28 +1138,28 @@ Partial Module Variable_lib
                     MessageBox.Show(My.Resources.ErrGetpara4, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Case Variable._MODEL.ZC7_IM7580A, Variable._MODEL.ZC7_IM7581, Variable._MODEL.ZC7_IM7583, Variable._MODEL.ZC7_IM7585, Variable._MODEL.ZC7_IM7587
-                Communication.SendAndReceive("PAR1?", val, 5000, True)
+                Communication.SendAndReceive("PAR1?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(0) = Array.IndexOf(paracmd_IM758X, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara1, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR2?", val, 5000, True)
+                Communication.SendAndReceive("PAR2?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(1) = Array.IndexOf(paracmd_IM758X, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara2, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR3?", val, 5000, True)
+                Communication.SendAndReceive("PAR3?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(2) = Array.IndexOf(paracmd_IM758X, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara3, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR4?", val, 5000, True)
+                Communication.SendAndReceive("PAR4?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(3) = Array.IndexOf(paracmd_IM758X, val)
@@ -1167,14 +1167,14 @@ Partial Module Variable_lib
                     MessageBox.Show(My.Resources.ErrGetpara4, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Case Else
-                Communication.SendAndReceive("PAR1?", val, 5000, True)
+                Communication.SendAndReceive("PAR1?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(0) = Array.IndexOf(paracmd, val)
                 Else
                     MessageBox.Show(My.Resources.ErrGetpara1, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive("PAR2?", val, 5000, True)
+                Communication.SendAndReceive("PAR2?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.para(1) = Array.IndexOf(paracmd, val)
@@ -1186,14 +1186,14 @@ Partial Module Variable_lib
                     Variable.para(2) = Variable._PARAMETER.NONE
                     Variable.para(3) = Variable._PARAMETER.NONE
                 Else
-                    Communication.SendAndReceive("PAR3?", val, 5000, True)
+                    Communication.SendAndReceive("PAR3?", val, TimeoutDefault, True)
                     BoolRtn = Variable.CheckCommandErr
                     If BoolRtn = True Then
                         Variable.para(2) = Array.IndexOf(paracmd, val)
                     Else
                         MessageBox.Show(My.Resources.ErrGetpara3, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
-                    Communication.SendAndReceive("PAR4?", val, 5000, True)
+                    Communication.SendAndReceive("PAR4?", val, TimeoutDefault, True)
                     BoolRtn = Variable.CheckCommandErr
                     If BoolRtn = True Then
                         Variable.para(3) = Array.IndexOf(paracmd, val)
@@ -1215,7 +1215,7 @@ Partial Module Variable_lib
         Dim BoolRtn As Boolean = False
         Dim val As String = ""
 
-        Communication.SendAndReceive(":TRANS:PAR:MEAS?", val, 5000, True)
+        Communication.SendAndReceive(":TRANS:PAR:MEAS?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' Both slots take the same index, matching SetParameter_Trans. A reply that is not in
@@ -1226,7 +1226,7 @@ Partial Module Variable_lib
             MessageBox.Show(My.Resources.ErrGetpara1, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
-        Communication.SendAndReceive(":TRANS:PAR?", val, 5000, True)
+        Communication.SendAndReceive(":TRANS:PAR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.para(2) = Array.IndexOf(paracmd, val)
@@ -1430,7 +1430,7 @@ Partial Module Variable_lib
         Dim val As String = ""
         Dim BoolVal As Boolean = Nothing
 
-        Communication.SendAndReceive(":FREQ?", val, 5000, True)
+        Communication.SendAndReceive(":FREQ?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.freq = StringToDouble(val, BoolVal)
@@ -1534,7 +1534,7 @@ Partial Module Variable_lib
 
         Select Case Variable.Model
             Case Variable._MODEL.ZC7_IM7580A, Variable._MODEL.ZC7_IM7581, Variable._MODEL.ZC7_IM7583, Variable._MODEL.ZC7_IM7585, Variable._MODEL.ZC7_IM7587
-                Communication.SendAndReceive(":LEV?", val, 5000, True)
+                Communication.SendAndReceive(":LEV?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     ' A reply that matches none of the three entries leaves level unchanged, but
@@ -1552,7 +1552,7 @@ Partial Module Variable_lib
                     MessageBox.Show(My.Resources.ErrGetac, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Case Else
-                Communication.SendAndReceive(":LEV?", val, 5000, True)
+                Communication.SendAndReceive(":LEV?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Select Case val
@@ -1615,7 +1615,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:LEV?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LEV?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -1751,21 +1751,21 @@ Partial Module Variable_lib
         ' the three queries.
         Select Case Variable.Model
             Case Variable._MODEL.ZC7_IM7580A, Variable._MODEL.ZC7_IM7581, Variable._MODEL.ZC7_IM7583, Variable._MODEL.ZC7_IM7585, Variable._MODEL.ZC7_IM7587
-                Communication.SendAndReceive(":LEV:POW?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:POW?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_p = StringToSingle(val, BoolVal)
                 Else
                     MessageBox.Show(My.Resources.ErrGetacv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive(":LEV:VOLT?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:VOLT?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_v = StringToSingle(val, BoolVal)
                 Else
                     MessageBox.Show(My.Resources.ErrGetaccv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive(":LEV:CURR?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:CURR?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_i = StringToSingle(val, BoolVal)
@@ -1773,21 +1773,21 @@ Partial Module Variable_lib
                     MessageBox.Show(My.Resources.ErrGetaccc, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Case Else
-                Communication.SendAndReceive(":LEV:CVOLT?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:CVOLT?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_cv = StringToSingle(val, BoolVal)
                 Else
                     MessageBox.Show(My.Resources.ErrGetaccv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive(":LEV:VOLT?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:VOLT?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_v = StringToSingle(val, BoolVal)
                 Else
                     MessageBox.Show(My.Resources.ErrGetacv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
-                Communication.SendAndReceive(":LEV:CCURR?", val, 5000, True)
+                Communication.SendAndReceive(":LEV:CCURR?", val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     Variable.level_cc = StringToSingle(val, BoolVal)
@@ -1954,21 +1954,21 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:LEV:VOLT?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LEV:VOLT?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.level_v_dc = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetdcv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":DCR:LEV:CVOLT?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LEV:CVOLT?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.level_cv_dc = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetdccv, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":DCR:LEV:CCURR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LEV:CCURR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.level_cc_dc = StringToSingle(val, BoolVal)
@@ -2038,7 +2038,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":LIM?", val, 5000, True)
+        Communication.SendAndReceive(":LIM?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2094,7 +2094,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:LIM?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LIM?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2177,21 +2177,21 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":LIM:CURR?", val, 5000, True)
+        Communication.SendAndReceive(":LIM:CURR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_i = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetaclimitcc, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":LIM:CURR?", val, 5000, True)
+        Communication.SendAndReceive(":LIM:CURR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_i = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetaclimitcc, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":LIM:VOLT?", val, 5000, True)
+        Communication.SendAndReceive(":LIM:VOLT?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_v = StringToSingle(val, BoolVal)
@@ -2268,21 +2268,21 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:LIM:CURR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LIM:CURR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_i_dc = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetdclimitcc, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":DCR:LIM:CURR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LIM:CURR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_i_dc = StringToSingle(val, BoolVal)
         Else
             MessageBox.Show(My.Resources.ErrGetdclimitcc, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
-        Communication.SendAndReceive(":DCR:LIM:VOLT?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LIM:VOLT?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.limit_v_dc = StringToSingle(val, BoolVal)
@@ -2334,7 +2334,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":RANG:AUTO?", val, 5000, True)
+        Communication.SendAndReceive(":RANG:AUTO?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2390,7 +2390,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:RANG:AUTO?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:RANG:AUTO?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2449,7 +2449,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":RANG?", val, 5000, True)
+        Communication.SendAndReceive(":RANG?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' The instrument reports the range as a number starting at 1, but range is kept
@@ -2504,7 +2504,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:RANG?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:RANG?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' This uses the same one-based to zero-based shift as GetRange: a reply of "4" is
@@ -2673,7 +2673,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":RANG:LOWZ?", val, 5000, True)
+        Communication.SendAndReceive(":RANG:LOWZ?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2730,7 +2730,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:RANG:LOWZ?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:RANG:LOWZ?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2789,9 +2789,9 @@ Partial Module Variable_lib
                 ' On IM3523 the speed is written to all ranges at once but read back for the
                 ' present range only. range must therefore already hold the current value when
                 ' this query is built.
-                Communication.SendAndReceive(":RANG:SYNC:SPEE? " & rangecmd(Variable.range), val, 5000, True)
+                Communication.SendAndReceive(":RANG:SYNC:SPEE? " & rangecmd(Variable.range), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":SPEE?", val, 5000, True)
+                Communication.SendAndReceive(":SPEE?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -2862,9 +2862,9 @@ Partial Module Variable_lib
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the DC speed is read for the range held in range_dc, so GetRange_dc
                 ' has to run first.
-                Communication.SendAndReceive(":DCR:RANG:SYNC:SPEE? " & rangecmd(Variable.range_dc), val, 5000, True)
+                Communication.SendAndReceive(":DCR:RANG:SYNC:SPEE? " & rangecmd(Variable.range_dc), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":DCR:SPEE?", val, 5000, True)
+                Communication.SendAndReceive(":DCR:SPEE?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -2917,7 +2917,7 @@ Partial Module Variable_lib
         Dim BoolRtn As Boolean = False
         Dim val As String = ""
 
-        Communication.SendAndReceive(":TRIG?", val, 5000, True)
+        Communication.SendAndReceive(":TRIG?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -2977,9 +2977,9 @@ Partial Module Variable_lib
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the averaging count is read for the range held in range; SetAveNum
                 ' writes it to all ranges.
-                Communication.SendAndReceive(":RANG:SYNC:AVER? " & rangecmd(Variable.range), val, 5000, True)
+                Communication.SendAndReceive(":RANG:SYNC:AVER? " & rangecmd(Variable.range), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":AVER?", val, 5000, True)
+                Communication.SendAndReceive(":AVER?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -3045,9 +3045,9 @@ Partial Module Variable_lib
         Select Case Variable.Model
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the DC averaging count is read for the range held in range_dc.
-                Communication.SendAndReceive(":DCR:RANG:SYNC:AVER? " & rangecmd(Variable.range_dc), val, 5000, True)
+                Communication.SendAndReceive(":DCR:RANG:SYNC:AVER? " & rangecmd(Variable.range_dc), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":DCR:AVER?", val, 5000, True)
+                Communication.SendAndReceive(":DCR:AVER?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -3105,9 +3105,9 @@ Partial Module Variable_lib
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the trigger delay is read for the range held in range;
                 ' SetTrigDelayTime writes it to all ranges.
-                Communication.SendAndReceive(":RANG:SYNC:TRIG:DEL? " & rangecmd(Variable.range), val, 5000, True)
+                Communication.SendAndReceive(":RANG:SYNC:TRIG:DEL? " & rangecmd(Variable.range), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":TRIG:DEL?", val, 5000, True)
+                Communication.SendAndReceive(":TRIG:DEL?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -3160,7 +3160,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:DEL?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:DEL?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.trig_delay_time_dc = StringToSingle(val, BoolVal)
@@ -3219,9 +3219,9 @@ Partial Module Variable_lib
         Select Case Variable.Model
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the trigger sync state is read for the range held in range.
-                Communication.SendAndReceive(":RANG:SYNC:SSO? " & rangecmd(Variable.range), val, 5000, True)
+                Communication.SendAndReceive(":RANG:SYNC:SSO? " & rangecmd(Variable.range), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":SSO?", val, 5000, True)
+                Communication.SendAndReceive(":SSO?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -3288,9 +3288,9 @@ Partial Module Variable_lib
         Select Case Variable.Model
             Case Variable._MODEL.BT_IM3523
                 ' On IM3523 the trigger sync wait time is read for the range held in range.
-                Communication.SendAndReceive(":RANG:SYNC:SSO:WAIT? " & rangecmd(Variable.range), val, 5000, True)
+                Communication.SendAndReceive(":RANG:SYNC:SSO:WAIT? " & rangecmd(Variable.range), val, TimeoutDefault, True)
             Case Else
-                Communication.SendAndReceive(":SSO:WAIT?", val, 5000, True)
+                Communication.SendAndReceive(":SSO:WAIT?", val, TimeoutDefault, True)
         End Select
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
@@ -3342,7 +3342,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive("DCB?", val, 5000, True)
+        Communication.SendAndReceive("DCB?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -3399,7 +3399,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive("DCB:LEV?", val, 5000, True)
+        Communication.SendAndReceive("DCB:LEV?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.dc_bias_level = StringToSingle(val, BoolVal)
@@ -3450,7 +3450,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:ADJ?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:ADJ?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -3511,7 +3511,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:DCD?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:DCD?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.dc_delay_time_dc = StringToSingle(val, BoolVal)
@@ -3565,7 +3565,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:ADJD?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:ADJD?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.adj_delay_time_dc = StringToSingle(val, BoolVal)
@@ -3616,7 +3616,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:LFR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:LFR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -3678,7 +3678,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:TCOR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:TCOR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -3741,7 +3741,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":DCR:TCOR:PAR?", val, 5000, True)
+        Communication.SendAndReceive(":DCR:TCOR:PAR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' The reply is split on commas: the first field is the base temperature and the second
@@ -3788,7 +3788,7 @@ Partial Module Variable_lib
         Dim BoolRtn As Boolean = False
         Dim val As String = ""
 
-        Communication.SendAndReceive(":MEAS:VAL?", val, 5000, True)
+        Communication.SendAndReceive(":MEAS:VAL?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.MeasureValid = val
@@ -3850,7 +3850,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":SWE:MAIN:SOUR?", val, 5000, True)
+        Communication.SendAndReceive(":SWE:MAIN:SOUR?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case Variable.Model
@@ -3950,7 +3950,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":SWE:DRAW?", val, 5000, True)
+        Communication.SendAndReceive(":SWE:DRAW?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -4014,7 +4014,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive("SWE:PDEL?", val, 5000, True)
+        Communication.SendAndReceive("SWE:PDEL?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Variable.Sweep.delay_time = StringToSingle(val, BoolVal)
@@ -4095,7 +4095,7 @@ Partial Module Variable_lib
         ' For IM758X models the reply holds start, stop and point count, and the scale is read
         ' with a separate :GRAP:SCAL? query. Other models return the scale as a fourth field. A
         ' reply with fewer fields than are indexed throws IndexOutOfRangeException.
-        Communication.SendAndReceive(":LIST:STAR:STOP?", val, 5000, True)
+        Communication.SendAndReceive(":LIST:STAR:STOP?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             strArray = val.Split(",")
@@ -4106,7 +4106,7 @@ Partial Module Variable_lib
                     Variable.Sweep_IM758X(Variable.Sweep.main_source).sweep1_start = StringToDouble(strArray(0), BoolVal)
                     Variable.Sweep_IM758X(Variable.Sweep.main_source).sweep1_stop = StringToDouble(strArray(1), BoolVal)
                     Variable.Sweep_IM758X(Variable.Sweep.main_source).sweep_num = StringToInteger(strArray(2), BoolVal)
-                    Communication.SendAndReceive(":GRAP:SCAL?", val, 5000, True)
+                    Communication.SendAndReceive(":GRAP:SCAL?", val, TimeoutDefault, True)
                     BoolRtn = Variable.CheckCommandErr
                     If BoolRtn = True Then
                         Select Case val
@@ -4145,7 +4145,7 @@ Partial Module Variable_lib
         ' of the _SWEEPMAIN enumeration.
         If Variable.Model <> Variable._MODEL.ZC7_IM7580A And Variable.Model <> Variable._MODEL.ZC7_IM7581 And Variable.Model <> Variable._MODEL.ZC7_IM7583 And Variable.Model <> Variable._MODEL.ZC7_IM7585 And Variable.Model <> Variable._MODEL.ZC7_IM7587 _
         Or (Variable.Sweep.main_source = Variable._SWEEPMAIN.FREQ OrElse Variable.Sweep.main_source = Variable._SWEEPMAIN.ZTD) Then
-            Communication.SendAndReceive(":LIST:CENT?", val, 5000, True)
+            Communication.SendAndReceive(":LIST:CENT?", val, TimeoutDefault, True)
             BoolRtn = Variable.CheckCommandErr
             If BoolRtn = True Then
                 strArray = val.Split(",")
@@ -4168,7 +4168,7 @@ Partial Module Variable_lib
         ' equals _SWEEPMAIN.FREQ or _SWEEPMAIN.ZTD.
         If Variable.Model <> Variable._MODEL.ZC7_IM7580A And Variable.Model <> Variable._MODEL.ZC7_IM7581 And Variable.Model <> Variable._MODEL.ZC7_IM7583 And Variable.Model <> Variable._MODEL.ZC7_IM7585 And Variable.Model <> Variable._MODEL.ZC7_IM7587 _
         Or (Variable.Sweep.main_source = Variable._SWEEPMAIN.FREQ OrElse Variable.Sweep.main_source = Variable._SWEEPMAIN.ZTD) Then
-            Communication.SendAndReceive(":LIST:STAR:STEP?", val, 5000, True)
+            Communication.SendAndReceive(":LIST:STAR:STEP?", val, TimeoutDefault, True)
             BoolRtn = Variable.CheckCommandErr
             If BoolRtn = True Then
                 strArray = val.Split(",")
@@ -4188,7 +4188,7 @@ Partial Module Variable_lib
 
         ' The interval form is read for every model that reaches this point. Its result alone
         ' decides the return value, so earlier query failures show up only as message boxes.
-        Communication.SendAndReceive(":LIST:INT?", val, 5000, True)
+        Communication.SendAndReceive(":LIST:INT?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             strArray = val.Split(",")
@@ -4220,7 +4220,7 @@ Partial Module Variable_lib
         Dim BoolVal As Boolean
         Dim sweepnum As Integer = 0
 
-        Communication.SendAndReceive(":SEGM:NUM?", val, 5000, True)
+        Communication.SendAndReceive(":SEGM:NUM?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' VB evaluates the loop bound once when the loop starts, so reusing val for each
@@ -4229,7 +4229,7 @@ Partial Module Variable_lib
                 ' Segments are numbered from 1 on the instrument. The third field of each reply is
                 ' that segment's point count, so segments of 10, 20 and 5 points give 35. A failed
                 ' segment query is skipped and its points are missing from the total.
-                Communication.SendAndReceive(":SEGM:START:STOP? " & ValueToString(i + 1, "D"), val, 5000, True)
+                Communication.SendAndReceive(":SEGM:START:STOP? " & ValueToString(i + 1, "D"), val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     strArray = val.Split(",")
@@ -4258,13 +4258,13 @@ Partial Module Variable_lib
         Dim BoolVal As Boolean
         Dim sweepnum As Integer = 0
 
-        Communication.SendAndReceive(":SEGM:NUM?", val, 5000, True)
+        Communication.SendAndReceive(":SEGM:NUM?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' This loop works as in GetSweepPoint_SegOn: segments are numbered from 1, the third
             ' field of each interval reply is added to the total, and failed replies are skipped.
             For i As Integer = 0 To StringToInteger(val, BoolVal) - 1
-                Communication.SendAndReceive(":SEGM:INT? " & ValueToString(i + 1, "D"), val, 5000, True)
+                Communication.SendAndReceive(":SEGM:INT? " & ValueToString(i + 1, "D"), val, TimeoutDefault, True)
                 BoolRtn = Variable.CheckCommandErr
                 If BoolRtn = True Then
                     strArray = val.Split(",")
@@ -4320,7 +4320,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":SWE:TRIG?", val, 5000, True)
+        Communication.SendAndReceive(":SWE:TRIG?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             Select Case val
@@ -4382,7 +4382,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        Communication.SendAndReceive(":SEGM?", val, 5000, True)
+        Communication.SendAndReceive(":SEGM?", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             ' Index 0 reads as SEGOFF, 1 as SEGON and 2 as SEGLIST. SyncANAset picks its sweep
@@ -4419,7 +4419,7 @@ Partial Module Variable_lib
 
         ' The four queries fill graphcolor(0) to graphcolor(3) in order. An "OFF" reply stores 0,
         ' the same value InitSweep uses. The result reflects only the last query.
-        Communication.SendAndReceive(":GRAP:COL? 1,1", val, 5000, True)
+        Communication.SendAndReceive(":GRAP:COL? 1,1", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             If val = "OFF" Then
@@ -4431,7 +4431,7 @@ Partial Module Variable_lib
             MessageBox.Show(My.Resources.ErrGetgraphcolor1, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
-        Communication.SendAndReceive(":GRAP:COL? 1,2", val, 5000, True)
+        Communication.SendAndReceive(":GRAP:COL? 1,2", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             If val = "OFF" Then
@@ -4443,7 +4443,7 @@ Partial Module Variable_lib
             MessageBox.Show(My.Resources.ErrGetgraphcolor2, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
-        Communication.SendAndReceive(":GRAP:COL? 1,3", val, 5000, True)
+        Communication.SendAndReceive(":GRAP:COL? 1,3", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             If val = "OFF" Then
@@ -4455,7 +4455,7 @@ Partial Module Variable_lib
             MessageBox.Show(My.Resources.ErrGetgraphcolor3, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
 
-        Communication.SendAndReceive(":GRAP:COL? 1,4", val, 5000, True)
+        Communication.SendAndReceive(":GRAP:COL? 1,4", val, TimeoutDefault, True)
         BoolRtn = Variable.CheckCommandErr
         If BoolRtn = True Then
             If val = "OFF" Then
