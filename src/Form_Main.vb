@@ -120,9 +120,9 @@ Public Class Form_Main
         Me.Cursor = Cursors.WaitCursor
 
         If Rbtn_RS.Checked Then
-            Communication = New Communication_Serial(0, 3, Cbx_RS_port.Text, StringToInteger(Cbx_RS_speed.Text, err))
+            Communication = New Communication_Serial(Communication_Base.INTERFACE_TYPE.RS232C, Communication_Base.TERMINATOR_TYPE.ANY, Cbx_RS_port.Text, StringToInteger(Cbx_RS_speed.Text, err))
         ElseIf Rbtn_GPIB.Checked Then
-            Communication = New Communication_GPIB(1, 3, 0, StringToByte(Cbx_GPIB_address.Text, err), 0)
+            Communication = New Communication_GPIB(Communication_Base.INTERFACE_TYPE.GPIB, Communication_Base.TERMINATOR_TYPE.ANY, 0, StringToByte(Cbx_GPIB_address.Text, err), 0)
         ElseIf Rbtn_USB.Checked Then
             Dim r As Regex = New Regex("\((COM\d+)\)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             Dim m As Match = r.Match(Cbx_USB_port.Text)
@@ -131,7 +131,7 @@ Public Class Form_Main
             ' "COM5". Text without "(COMn)" gives an empty port name. USB serial always runs at
             ' 9600 baud.
             If ((m.Success And (m.Groups.Count >= 2))) Then port_name = m.Groups(1).Value Else port_name = ""
-            Communication = New Communication_Serial(2, 3, port_name, 9600)
+            Communication = New Communication_Serial(Communication_Base.INTERFACE_TYPE.USB, Communication_Base.TERMINATOR_TYPE.ANY, port_name, 9600)
         ElseIf Rbtn_LAN.Checked Then
 
             ' This is a placeholder; TryParse overwrites it.
@@ -148,7 +148,7 @@ Public Class Form_Main
                 GoTo L0
             End If
 
-            Communication = New Communication_LAN(3, 3, ipaddr, port)
+            Communication = New Communication_LAN(Communication_Base.INTERFACE_TYPE.LAN, Communication_Base.TERMINATOR_TYPE.ANY, ipaddr, port)
         Else
             ' No interface radio button is checked, so report a failure without creating a
             ' Communication object.

@@ -93,24 +93,24 @@ Partial Module Variable_lib
         Dim BoolRtn As Boolean = False
         Dim val As String = ""
 
-        ' TerminatorType is set to 3 before the terminator query is sent.
-        Communication.TerminatorType = 3
+        ' TerminatorType is set to ANY before the terminator query is sent.
+        Communication.TerminatorType = Communication_Base.TERMINATOR_TYPE.ANY
         BoolRtn = Communication.SendAndReceive(":TRAN:TERM?", val, TimeoutDefault, True)
         If BoolRtn = True Then
-            ' On interface type 1 (LAN) a reply of "0" selects terminator type 2 and any other
-            ' reply selects 0. On any other interface "0" selects 0 and any other reply selects 1.
+            ' On GPIB a reply of "0" selects terminator LF and any other reply selects CRLF. On any
+            ' other interface "0" selects CRLF and any other reply selects CR.
             Select Case Variable.Communication.InterfaceType
-                Case 1 'LAN
+                Case Communication_Base.INTERFACE_TYPE.GPIB
                     If val = "0" Then
-                        Variable.Communication.TerminatorType = 2
+                        Variable.Communication.TerminatorType = Communication_Base.TERMINATOR_TYPE.LF
                     Else
-                        Variable.Communication.TerminatorType = 0
+                        Variable.Communication.TerminatorType = Communication_Base.TERMINATOR_TYPE.CRLF
                     End If
                 Case Else
                     If val = "0" Then
-                        Variable.Communication.TerminatorType = 0
+                        Variable.Communication.TerminatorType = Communication_Base.TERMINATOR_TYPE.CRLF
                     Else
-                        Variable.Communication.TerminatorType = 1
+                        Variable.Communication.TerminatorType = Communication_Base.TERMINATOR_TYPE.CR
                     End If
             End Select
             ' The terminate string is rebuilt from the new type so that the two stay in step.
