@@ -30,9 +30,9 @@ Public Class Form_HardCopy
         ' Fixed buffer of 10,000,000 bytes; the whole image plus terminator is received into it in
         ' one call.
         Dim ReceiveBinary(9999999) As Byte
-        Dim StringLength As Integer
+        Dim TerminatorLength As Integer
         Dim TotalReceiveLength As Integer
-        Dim BinaryLength As Integer
+        Dim DigitCount As Integer
         Dim Result As Boolean
 
         Dim CursorStatus As Cursor                          ' Cursor status
@@ -66,7 +66,7 @@ Public Class Form_HardCopy
 
         Else
             ' Terminate character length setting
-            StringLength = Variable.Communication.TerminateString.Length
+            TerminatorLength = Variable.Communication.TerminateString.Length
 
             ' Create Save File Dialog instance
             Dim dialog As New SaveFileDialog
@@ -117,33 +117,33 @@ Public Class Form_HardCopy
                 ' Each Receive call overwrites index 0, so the first header byte is dropped and
                 ' the second is read as the count of length digits. A non-digit byte gives 0
                 ' through Val.
-                BinaryLength = Val(Convert.ToChar(ReceiveBinary(0)))
+                DigitCount = Val(Convert.ToChar(ReceiveBinary(0)))
 
                 ' Receive binary data length
-                Result = Variable.Communication.Receive(ReceiveBinary, BinaryLength)
+                Result = Variable.Communication.Receive(ReceiveBinary, DigitCount)
                 If Result = False Then
                     GoTo ExitProcess
                 End If
-                Dim CadicalString As String = ""
-                For i As Integer = 0 To BinaryLength - 1
-                    CadicalString = CadicalString & Convert.ToChar(ReceiveBinary(i))
+                Dim LengthDigits As String = ""
+                For i As Integer = 0 To DigitCount - 1
+                    LengthDigits = LengthDigits & Convert.ToChar(ReceiveBinary(i))
                 Next
 
                 ' The digit string is the image size; the terminator length is added because it
                 ' follows the data. For example, digits "123456" with a 1-character terminator
                 ' give 123457 bytes to receive.
-                TotalReceiveLength = Functions.StringToInteger(CadicalString, Result) + StringLength
+                TotalReceiveLength = Functions.StringToInteger(LengthDigits, Result) + TerminatorLength
 
                 ' Progress Bar setting
                 Pgb.Maximum = TotalReceiveLength
                 Pgb.Value = 0
 
                 ' Progress display setting
-                Dim Delegate_inst2 As CommunicationDelegate = New CommunicationDelegate
-                Delegate_inst2.NotifyFunction = New CommunicationDelegate.DelegateFunction(AddressOf UpdateProgress)
+                Dim ProgressNotify As CommunicationDelegate = New CommunicationDelegate
+                ProgressNotify.NotifyFunction = New CommunicationDelegate.DelegateFunction(AddressOf UpdateProgress)
                 ' UpdateProgress is handed to the communication object before the data receive, so
                 ' the bar can follow that transfer.
-                Variable.Communication.ReceiveNotify = Delegate_inst2
+                Variable.Communication.ReceiveNotify = ProgressNotify
 
                 ' Data receive
                 Result = Variable.Communication.Receive(ReceiveBinary, TotalReceiveLength)
@@ -157,7 +157,7 @@ Public Class Form_HardCopy
                 Try
                     stmData = New FileStream(dialog.FileName, FileMode.Create, FileAccess.Write)
                     ' Write the data to the file.
-                    stmData.Write(ReceiveBinary, 0, TotalReceiveLength - StringLength)
+                    stmData.Write(ReceiveBinary, 0, TotalReceiveLength - TerminatorLength)
                 Catch ex As Exception
                     MessageBox.Show(My.Resources.ErrFileWrite, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     If stmData IsNot Nothing Then stmData.Close()
@@ -195,13 +195,8 @@ ExitProcess:
     ''' <remarks></remarks>
     Private Sub Btn_date_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_date.Click
 
-        Dim YMDHMS As String
-
-        ' Get current date
-        YMDHMS = Functions.ValueToString(Date.Now(), "yyyy-MM-dd_HH-mm-ss")
-
-        ' Filename setting
-        Tbx_filename.Text = YMDHMS
+        ' Filename setting from the current date
+        Tbx_filename.Text = Functions.ValueToString(Date.Now(), "yyyy-MM-dd_HH-mm-ss")
 
     End Sub
 
