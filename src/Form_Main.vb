@@ -112,17 +112,16 @@ Public Class Form_Main
     'Open Communication Port
     Private Function PortOpen() As Boolean
 
-        ' Despite its name, err is a success flag. True means the port is open and ready, and it
-        ' is the return value.
-        Dim err As Boolean = False
+        ' True means the port is open and ready; it is the return value.
+        Dim succeeded As Boolean = False
         Dim cursorsave As Cursor = Me.Cursor
 
         Me.Cursor = Cursors.WaitCursor
 
         If Rbtn_RS.Checked Then
-            Communication = New Communication_Serial(Communication_Base.INTERFACE_TYPE.RS232C, Communication_Base.TERMINATOR_TYPE.ANY, Cbx_RS_port.Text, StringToInteger(Cbx_RS_speed.Text, err))
+            Communication = New Communication_Serial(Communication_Base.INTERFACE_TYPE.RS232C, Communication_Base.TERMINATOR_TYPE.ANY, Cbx_RS_port.Text, StringToInteger(Cbx_RS_speed.Text, succeeded))
         ElseIf Rbtn_GPIB.Checked Then
-            Communication = New Communication_GPIB(Communication_Base.INTERFACE_TYPE.GPIB, Communication_Base.TERMINATOR_TYPE.ANY, 0, StringToByte(Cbx_GPIB_address.Text, err), 0)
+            Communication = New Communication_GPIB(Communication_Base.INTERFACE_TYPE.GPIB, Communication_Base.TERMINATOR_TYPE.ANY, 0, StringToByte(Cbx_GPIB_address.Text, succeeded), 0)
         ElseIf Rbtn_USB.Checked Then
             Dim r As Regex = New Regex("\((COM\d+)\)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             Dim m As Match = r.Match(Cbx_USB_port.Text)
@@ -136,14 +135,14 @@ Public Class Form_Main
 
             ' This is a placeholder; TryParse overwrites it.
             Dim ipaddr As IPAddress = New IPAddress(0L)
-            err = System.Net.IPAddress.TryParse(Tbx_LAN_address.Text, ipaddr)
-            If Not err Then
+            succeeded = System.Net.IPAddress.TryParse(Tbx_LAN_address.Text, ipaddr)
+            If Not succeeded Then
                 MessageBox.Show(My.Resources.LANInvalidIPAddress, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 GoTo L0
             End If
 
-            Dim port As Integer = StringToInteger(Tbx_LAN_port.Text, err)
-            If Not err Then
+            Dim port As Integer = StringToInteger(Tbx_LAN_port.Text, succeeded)
+            If Not succeeded Then
                 MessageBox.Show(My.Resources.LANInvalidPortNumber, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 GoTo L0
             End If
@@ -152,20 +151,20 @@ Public Class Form_Main
         Else
             ' No interface radio button is checked, so report a failure without creating a
             ' Communication object.
-            err = False
+            succeeded = False
             InterfaceNG()
             GoTo L0
 
         End If
 
-        ' From here on, err reflects only whether Open succeeded.
-        err = Communication.Open
+        ' From here on, succeeded reflects only whether Open succeeded.
+        succeeded = Communication.Open
 
-        If err Then
+        If succeeded Then
             ' During the communication time test, the model query is skipped.
             If commtime = False Then
-                err = SetModel()
-                If Not err Then
+                succeeded = SetModel()
+                If Not succeeded Then
                     Communication.Close()
                     MsgBox(My.Resources.UnsupportedModel)
                     GoTo L0
@@ -173,8 +172,8 @@ Public Class Form_Main
             End If
 
             'Get receive terminator
-            err = GetTerminator()
-            If Not err Then
+            succeeded = GetTerminator()
+            If Not succeeded Then
                 Communication.Close()
                 InterfaceNG()
             End If
@@ -185,7 +184,7 @@ Public Class Form_Main
 ' Every early exit lands here, so the wait cursor is always restored.
 L0:
         Me.Cursor = cursorsave
-        Return err
+        Return succeeded
     End Function
     Private Sub InitGPIB()
         ' Selects the second entry of the GPIB address list.
