@@ -234,56 +234,42 @@ Public Class Functions
     Public Shared Function ValueToString(ByVal ByteValue As Byte, ByVal Format As String) As String
         ' In every overload the invariant culture fixes the output regardless of system locale,
         ' e.g. 1234.5 with "N2" gives "1,234.50".
-        Dim ConvertResult As String = ByteValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return ByteValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' short変数を文字列に変換
     Public Shared Function ValueToString(ByVal ShortValue As Short, ByVal Format As String) As String
-        Dim ConvertResult As String = ShortValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return ShortValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' integer変数を文字列に変換
     Public Shared Function ValueToString(ByVal IntegerValue As Int32, ByVal Format As String) As String
-        Dim ConvertResult As String = IntegerValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return IntegerValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' long変数を文字列に変換
     Public Shared Function ValueToString(ByVal LongValue As Int64, ByVal Format As String) As String
-        Dim ConvertResult As String = LongValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return LongValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' single変数を文字列に変換
     Public Shared Function ValueToString(ByVal SingleValue As Single, ByVal Format As String) As String
-        Dim ConvertResult As String = SingleValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return SingleValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' double変数を文字列に変換
     Public Shared Function ValueToString(ByVal DoubleValue As Double, ByVal Format As String) As String
-        Dim ConvertResult As String = DoubleValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return DoubleValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' decimal変数を文字列に変換
     Public Shared Function ValueToString(ByVal DecimalValue As Decimal, ByVal Format As String) As String
-        Dim ConvertResult As String = DecimalValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return DecimalValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
     ' stringbuilder変数を文字列に変換
-    Public Shared Function ValueToString(ByVal DecimalValue As StringBuilder) As String
-        Return DecimalValue.ToString()
+    Public Shared Function ValueToString(ByVal BuilderValue As StringBuilder) As String
+        Return BuilderValue.ToString()
     End Function
 
     ' object変数を文字列に変換
@@ -294,9 +280,7 @@ Public Class Functions
 
     ' DateTime変数を文字列に変換
     Public Shared Function ValueToString(ByVal DateTimeValue As DateTime, ByVal Format As String) As String
-        Dim ConvertResult As String = DateTimeValue.ToString(Format, CultureInfo.InvariantCulture)
-
-        Return ConvertResult
+        Return DateTimeValue.ToString(Format, CultureInfo.InvariantCulture)
     End Function
 
 
@@ -348,16 +332,16 @@ Public Class Functions
     ''' wins because the test is strict. An empty collection or a NaN XPosition returns Nothing.
     ''' </summary>
     Public Shared Function SearchNearlyDataPoint(ByRef DataPointList As DataPointCollection, ByVal XPosition As Double) As DataPoint
-        Dim MaxDiff As Double = Double.MaxValue
+        Dim MinDiff As Double = Double.MaxValue
         Dim Diff As Double
         Dim BestPoint As DataPoint = Nothing
 
         For Each Point As DataPoint In DataPointList
             Diff = Math.Abs(XPosition - Point.XValue)
 
-            If Diff < MaxDiff Then
+            If Diff < MinDiff Then
                 BestPoint = Point
-                MaxDiff = Diff
+                MinDiff = Diff
             End If
         Next
 
