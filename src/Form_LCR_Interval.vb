@@ -118,13 +118,11 @@ Public Class Form_LCR_Interval
             '出力ストリームの初期化
             Select Case True
                 Case Rbtn_LCR_excelnew.Checked
-                    ' The argument selects the output: 0 is a new Excel workbook, 1 is an existing
-                    ' Excel workbook, and 2 is CSV.
-                    OutputStreamInitFlag = OpenStream(0)
+                    OutputStreamInitFlag = OpenStream(OutputData._SAVEFILETYPE.EXCEL_new)
                 Case Rbtn_LCR_excel.Checked
-                    OutputStreamInitFlag = OpenStream(1)
+                    OutputStreamInitFlag = OpenStream(OutputData._SAVEFILETYPE.EXCEL)
                 Case Rbtn_LCR_csv.Checked
-                    OutputStreamInitFlag = OpenStream(2)
+                    OutputStreamInitFlag = OpenStream(OutputData._SAVEFILETYPE.CSV)
             End Select
             'エラーがないときだけ計測開始
             If OutputStreamInitFlag = True Then

@@ -33,13 +33,12 @@ Public Class Form_LCR_ReturnKey
         BtnDisable()
 
         If Me.Rbtn_LCR_excelnew.Checked Then
-            ' Codes are 0 for new Excel, 1 for existing Excel and 2 for CSV; if none is checked,
-            ' result stays False and the buttons are re-enabled.
-            result = OutputData.OpenStream(0)
+            ' If none is checked, result stays False and the buttons are re-enabled.
+            result = OutputData.OpenStream(OutputData._SAVEFILETYPE.EXCEL_new)
         ElseIf Me.Rbtn_LCR_excel.Checked Then
-            result = OutputData.OpenStream(1)
+            result = OutputData.OpenStream(OutputData._SAVEFILETYPE.EXCEL)
         ElseIf Me.Rbtn_LCR_csv.Checked Then
-            result = OutputData.OpenStream(2)
+            result = OutputData.OpenStream(OutputData._SAVEFILETYPE.CSV)
         End If
 
         If result = True Then

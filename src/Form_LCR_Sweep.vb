@@ -104,13 +104,12 @@ Public Class Form_LCR_Sweep
         flag_meascheck = False
         If Setpoint() Then
             If Rbtn_LCR_excelnew.Checked Then
-                ' 0, 1 and 2 follow the excelnew, excel and csv buttons. Nothing is written unless
-                ' the stream opened.
-                flag = OpenStream(0)
+                ' Nothing is written unless the stream opened.
+                flag = OpenStream(OutputData._SAVEFILETYPE.EXCEL_new)
             ElseIf Rbtn_LCR_excel.Checked Then
-                flag = OpenStream(1)
+                flag = OpenStream(OutputData._SAVEFILETYPE.EXCEL)
             ElseIf Rbtn_LCR_csv.Checked Then
-                flag = OpenStream(2)
+                flag = OpenStream(OutputData._SAVEFILETYPE.CSV)
             End If
 
             If flag Then

@@ -75,9 +75,9 @@ Module OutputData
         Dim number As Double
         Try
             If csvWriter IsNot Nothing Then
-                Dim separator As String = If(My.Settings.Separator = 1, ";", ",")
+                Dim separator As String = If(My.Settings.Separator = _SEPARATOR.SEMICOLON, ";", ",")
                 For i = 0 To fields.Length - 1
-                    If My.Settings.DecimalSymbol = 1 AndAlso Double.TryParse(fields(i), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, number) Then
+                    If My.Settings.DecimalSymbol = _DECIMAL_SYMBOL.COMMA AndAlso Double.TryParse(fields(i), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, number) Then
                         fields(i) = fields(i).Replace(".", ",")
                     End If
                     If fields(i).Contains(separator) Then fields(i) = """" & fields(i) & """"
