@@ -1499,17 +1499,17 @@ Partial Public Class Form_LCR
 
                     Case 9 '3536
 
-                        ' IsACDC picks where the values start. DCR only starts at field 2 and
+                        ' IsACDC picks where the values start. AC+DC starts at field 2 and its DCR
                         ' passes field 1 where the other cases pass field 0. A result other than
-                        ' 0, 1 or 2 leaves startcountridx at 0, so the first value would be read
-                        ' from field 0.
+                        ' AC, DC or ACDC leaves startcountridx at 0, so the first value would be
+                        ' read from field 0.
                         Adcr = IsACDC()
-                        If Adcr = 0 Then
+                        If Adcr = AC_DC.AC Then
                             startcountridx = 1 'AC only
-                        ElseIf Adcr = 2 Then
-                            startcountridx = 2 'DCR ONLY
-                        ElseIf Adcr = 1 Then
-                            startcountridx = 1 'AC+DC
+                        ElseIf Adcr = AC_DC.ACDC Then
+                            startcountridx = 2 'AC+DC
+                        ElseIf Adcr = AC_DC.DC Then
+                            startcountridx = 1 'DC only
                         End If
 
                         If measval.Length > startcountridx Then
@@ -1525,7 +1525,7 @@ Partial Public Class Form_LCR
                                                 Value(i) += GetParaUnitStr(para(i))
                                             End If
                                         Case 15 'DCR  '3536
-                                            If Adcr = 2 Then
+                                            If Adcr = AC_DC.ACDC Then
                                                 Value(i) = ConvertMeasureValue(measval(1), measval(startcountridx), para(i), bRes)
                                                 If bRes = True Then
                                                     Value(i) += GetParaUnitStr(para(i))
@@ -1553,12 +1553,12 @@ Partial Public Class Form_LCR
                     Case Else
 
                         Adcr = IsACDC()
-                        If Adcr = 0 Then
+                        If Adcr = AC_DC.AC Then
                             startcountridx = 1 'AC only
-                        ElseIf Adcr = 2 Then
-                            startcountridx = 2 'DCR ONLY
-                        ElseIf Adcr = 1 Then
-                            startcountridx = 1 'AC+DC
+                        ElseIf Adcr = AC_DC.ACDC Then
+                            startcountridx = 2 'AC+DC
+                        ElseIf Adcr = AC_DC.DC Then
+                            startcountridx = 1 'DC only
                         End If
 
                         If measval.Length > startcountridx Then
@@ -1574,7 +1574,7 @@ Partial Public Class Form_LCR
                                         End If
                                     ElseIf para(i) = 15 Then
                                         'DCR
-                                        If Adcr = 2 Then
+                                        If Adcr = AC_DC.ACDC Then
                                             Value(i) = ConvertMeasureValue(measval(1), measval(startcountridx), para(i), bRes)
                                             If bRes = True Then
                                                 Value(i) += GetParaUnitStr(para(i))

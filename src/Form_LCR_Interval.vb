@@ -472,13 +472,13 @@ TrgExitLoop:
         ret_str = "DATE,TIME"
         '計測モードラベルの追加
         Dim i As Integer
-        ' 0 is AC, 1 is DC and 2 is both; each adds its own status column or columns.
+        ' Each adds its own status column or columns.
         Select Case IsACDC()
-            Case 0  'AC
+            Case AC_DC.AC
                 ret_str += ",AC Status"
-            Case 1  'DC
+            Case AC_DC.DC
                 ret_str += ",DC Status"
-            Case 2  'ACDC
+            Case AC_DC.ACDC
                 ret_str += ",AC Status,DC Status"
         End Select
         '計測パラメーター

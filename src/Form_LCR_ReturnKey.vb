@@ -174,11 +174,11 @@ Public Class Form_LCR_ReturnKey
         log = "DATE,TIME"
 
         Select Case Variable.IsACDC()
-            Case 0
+            Case Variable.AC_DC.AC
                 log &= ",AC Status"
-            Case 2
+            Case Variable.AC_DC.ACDC
                 log &= ",AC Status,DC Status"
-            Case 1
+            Case Variable.AC_DC.DC
                 log &= ",DC Status"
         End Select
 

@@ -401,14 +401,14 @@ Public Class Form_LCR_Sweep
         Dim tempStr As String = ""
         Dim ret As Integer
 
-        ' 0 means AC only, 1 DC only, and 2 both, with a blank line between the two blocks.
+        ' Both AC and DC get a blank line between the two blocks.
         ret = IsACDC()
 
-        If ret = 0 Or ret = 2 Then OutputSettingAC()
+        If ret = AC_DC.AC Or ret = AC_DC.ACDC Then OutputSettingAC()
 
-        If ret = 2 Then OutputStreamLine(tempStr)
+        If ret = AC_DC.ACDC Then OutputStreamLine(tempStr)
 
-        If ret = 1 Or ret = 2 Then OutputSettingDC()
+        If ret = AC_DC.DC Or ret = AC_DC.ACDC Then OutputSettingDC()
 
     End Sub
 
@@ -705,15 +705,15 @@ Public Class Form_LCR_Sweep
 
         'AC/DC status 
         ret = IsACDC()
-        If ret = 0 Then
+        If ret = AC_DC.AC Then
             tempHeadStr = tempHeadStr & ","
             tempHeadStr = tempHeadStr & "AC Status"
-        ElseIf ret = 2 Then
+        ElseIf ret = AC_DC.ACDC Then
             tempHeadStr = tempHeadStr & ","
             tempHeadStr = tempHeadStr & "AC Status"
             tempHeadStr = tempHeadStr & ","
             tempHeadStr = tempHeadStr & "DC Status"
-        ElseIf ret = 1 Then
+        ElseIf ret = AC_DC.DC Then
             tempHeadStr = tempHeadStr & ","
             tempHeadStr = tempHeadStr & "DC Status"
         End If
