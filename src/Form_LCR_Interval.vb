@@ -419,7 +419,7 @@ TrgExitLoop:
     Private Function TrgMeas(ByVal NeedLock As Boolean) As Integer
         Dim ret_str As String = ""
         Dim ret_val As String = ""
-        Dim flag_str As Integer = 0
+        Dim result As Integer = 0
 
         '強制割り込み禁止
         If NeedLock AndAlso Threading.Interlocked.CompareExchange(LockCounter, 1, 0) = 1 Then
@@ -433,26 +433,26 @@ TrgExitLoop:
         If Communication.Send("*TRG;") = False Then
             ' A return of 2 means a command to the instrument failed, and 1 means the line could
             ' not be written.
-            flag_str = 2
+            result = 2
         Else
             '計測データ受信
             If Communication.SendAndReceive(":MEAS?", ret_val, TimeoutForever, True) = False Then
-                flag_str = 2
+                result = 2
             Else
                 ret_str += ret_val
                 'モニター値
                 If Cbx_LCR_moni.Checked = True Then
                     If Communication.SendAndReceive(":MONI?", ret_val, TimeoutDefault, True) = False Then
-                        flag_str = 2
+                        result = 2
                     Else
                         ret_str += "," + ret_val
                     End If
                 End If
                 '書込み
-                If flag_str <> 0 Then
+                If result <> 0 Then
                     ' The row is not written when the monitor query failed.
                 ElseIf OutputStreamLine(ret_str) = False Then
-                    flag_str = 1
+                    result = 1
                 Else
                     ' This lets the Stop button and timer ticks run between readings. It is how
                     ' the back-to-back loop notices that MeasureFlag was cleared.
@@ -464,7 +464,7 @@ TrgExitLoop:
         If NeedLock Then
             Threading.Interlocked.Exchange(LockCounter, 0)
         End If
-        Return flag_str
+        Return result
     End Function
     Private Sub OutputHeader()
         Dim ret_str As String = ""

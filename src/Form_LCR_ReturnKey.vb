@@ -117,7 +117,7 @@ Public Class Form_LCR_ReturnKey
         ' The timestamp fills the DATE and TIME columns, and its trailing comma lets the reading
         ' follow directly, e.g. "yyyy-MM-dd,HH:mm:ss,:MEAS?-reply".
         Dim datastr As String = ""
-        Dim acbyte As String = ""
+        Dim reply As String = ""
 
 
         result = False
@@ -138,25 +138,25 @@ Public Class Form_LCR_ReturnKey
         End If
 
         ' データメモリ参照  
-        result = Variable.Communication.SendAndReceive(":MEAS?", acbyte, TimeoutForever, True)
+        result = Variable.Communication.SendAndReceive(":MEAS?", reply, TimeoutForever, True)
         If result = False Then
             Return result
         End If
 
         ' データストリングの生成  
-        datastr = datastr & acbyte
+        datastr = datastr & reply
 
 
         ' 波形モニタ参照  
         If Cbx_LCR_moni.Checked = True Then
             ' 波形モニタデータ参照  
-            result = Variable.Communication.SendAndReceive(":MONI?", acbyte, TimeoutDefault, True)
+            result = Variable.Communication.SendAndReceive(":MONI?", reply, TimeoutDefault, True)
             If result = False Then
                 Return result
             End If
             ' Monitor values go after the parameters, in the same order as the header columns
             ' added in OutputHeader.
-            datastr = datastr & "," & acbyte
+            datastr = datastr & "," & reply
         End If
 
         result = OutputData.OutputStreamLine(datastr)
@@ -167,34 +167,33 @@ Public Class Form_LCR_ReturnKey
     '  -  -  -  測定ファイル書込み(HEADER)  -  -  -  
     Private Sub OutputHeader()
 
-        Dim log As String
+        Dim header As String
         Dim i As Integer
 
-        log = ""
-        log = "DATE,TIME"
+        header = "DATE,TIME"
 
         Select Case Variable.IsACDC()
             Case Variable.AC_DC.AC
-                log &= ",AC Status"
+                header &= ",AC Status"
             Case Variable.AC_DC.ACDC
-                log &= ",AC Status,DC Status"
+                header &= ",AC Status,DC Status"
             Case Variable.AC_DC.DC
-                log &= ",DC Status"
+                header &= ",DC Status"
         End Select
 
         Select Case Variable.Model
             Case 0 To 4
                 For i = 0 To Variable.para.Length - 1
                     ' A zero entry in para adds no column; each nonzero entry adds one label.
-                    If Variable.para(i) <> 0 Then log = log & "," & Variable.paralabel_IM758X(Variable.para(i))
+                    If Variable.para(i) <> 0 Then header = header & "," & Variable.paralabel_IM758X(Variable.para(i))
                 Next
             Case 9
                 For i = 0 To Variable.para.Length - 1
-                    If Variable.para(i) <> 0 Then log = log & "," & Variable.paralabel_IM3536(Variable.para(i))
+                    If Variable.para(i) <> 0 Then header = header & "," & Variable.paralabel_IM3536(Variable.para(i))
                 Next
             Case Else
                 For i = 0 To Variable.para.Length - 1
-                    If Variable.para(i) <> 0 Then log = log & "," & Variable.paralabel_All(Variable.para(i))
+                    If Variable.para(i) <> 0 Then header = header & "," & Variable.paralabel_All(Variable.para(i))
                 Next
         End Select
 
@@ -203,14 +202,14 @@ Public Class Form_LCR_ReturnKey
             Select Case Variable.Model
                 ' Models 0 to 4 get only the two AC monitor columns.
                 Case 0 To 4
-                    log &= ",AC Vmoni,AC Imoni"
+                    header &= ",AC Vmoni,AC Imoni"
                 Case Else
-                    log &= ",AC Vmoni,AC Imoni,DC Vmoni,DC Imoni"
+                    header &= ",AC Vmoni,AC Imoni,DC Vmoni,DC Imoni"
             End Select
 
         End If
 
-        OutputData.OutputStreamLine(log)
+        OutputData.OutputStreamLine(header)
 
     End Sub
 

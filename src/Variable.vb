@@ -728,7 +728,7 @@ Module Variable
     'データフォーマット変換関数
     Public Function ConvertMeasureValue(ByVal status As String, ByVal value As String, ByVal para As Integer, ByRef display As Boolean) As String
 
-        Dim IsNAN As Boolean
+        Dim parsed As Boolean
 
         ' display is cleared only where value is replaced by a text label or by the empty
         ' no-measurement result, so callers can tell a converted number from a message.
@@ -776,7 +776,7 @@ Module Variable
                     ' For T the status code is not consulted at all. Only the exact value
                     ' 9.99999E+33 turns into DISP OUT; any other value is converted and returned
                     ' at once.
-                    If StringToDouble(value, IsNAN) = 9.99999E+33 Then
+                    If StringToDouble(value, parsed) = 9.99999E+33 Then
                         value = "DISP OUT"
                         display = False
                     Else
@@ -800,7 +800,7 @@ Module Variable
                         ' value.
                         Select Case mode
                             Case _MODE.TRANSFORMER
-                                If StringToDouble(value, IsNAN) = 9.99999E+33 Then
+                                If StringToDouble(value, parsed) = 9.99999E+33 Then
                                     value = " --- "
                                     display = False
                                 Else
