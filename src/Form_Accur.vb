@@ -368,10 +368,10 @@ Public Class Form_Accur
 
         Variable.Model = MODEL.M7587
         Cbx_Model.Items.Clear()
-        Cbx_Model.Items.AddRange(CType(ModelStr, Object()))
+        Cbx_Model.Items.AddRange(ModelStr)
         ' The whole form compares Cbx_Model.SelectedIndex directly with MODEL values, so the order
         ' of ModelStr must follow the MODEL numbering.
-        Cbx_Model.SelectedIndex = CInt(Variable.Model)
+        Cbx_Model.SelectedIndex = Variable.Model
 
         Cbx_Para.SelectedIndex = 0
         Tbx_Level.Text = Functions.ValueToString(INIT_LEV, "F3")
@@ -451,19 +451,19 @@ Public Class Form_Accur
                 Case MODEL.M7580A, MODEL.M7581, MODEL.M7583, MODEL.M7585, MODEL.M7587 '(Freqの値によって変わるだけなので) 
                     Cbx_Range.Items.Clear()
                     Cbx_Range.Items.AddRange(Variable_lib.GetAllRangeStr2(RANGE._100ohm))
-                    Cbx_Range.SelectedIndex = CInt(0)
+                    Cbx_Range.SelectedIndex = 0
                     Cbx_Range.Enabled = False
                     Btn_Range_Auto.Enabled = False
                 Case MODEL.M4291B1
                     Cbx_Range.Items.Clear()
                     Cbx_Range.Items.AddRange(Variable_lib.GetAllRangeStr2(RANGE._100ohm))
-                    Cbx_Range.SelectedIndex = CInt(4)
+                    Cbx_Range.SelectedIndex = 4
                     Cbx_Range.Enabled = True
                     Btn_Range_Auto.Enabled = True
                 Case Else
                     Cbx_Range.Items.Clear()
                     Cbx_Range.Items.AddRange(Variable_lib.GetAllRangeStr2(RANGE._300ohm))
-                    Cbx_Range.SelectedIndex = CInt(4)
+                    Cbx_Range.SelectedIndex = 4
                     Cbx_Range.Enabled = True
                     Btn_Range_Auto.Enabled = True
             End Select
@@ -672,7 +672,7 @@ Public Class Form_Accur
         ' do not trigger updates. Form_Accur_Load calls UpdateSetting(ALL) and UpdateLabel itself
         ' once instead.
         If Me.CanFocus Then
-            Variable.Model = CType(Cbx_Model.SelectedIndex, MODEL)
+            Variable.Model = Cbx_Model.SelectedIndex
             UpdateSetting(UPDATE_MODE.MODEL)
             UpdateLabel()
             Me.Refresh()
@@ -876,7 +876,7 @@ Public Class Form_Accur
         Call GetSetting()
 
         ret = Variable_lib.ConvToZPH( _
-            g_Z, g_PH, g_MeasMain, g_MeasSub, g_Para, CDbl(g_Freq))
+            g_Z, g_PH, g_MeasMain, g_MeasSub, g_Para, g_Freq)
         If Not ret Then
             Me.Btn_Calc.Enabled = True
             Exit Sub
@@ -907,7 +907,7 @@ Public Class Form_Accur
                 Case Is <> MAIN_PARA.RDC
                     ' g_Freq was converted to Hz in GetSetting, so it is turned back into MHz for
                     ' SetParameter.
-                    tFreq = CDbl(g_Freq / 1000000.0)
+                    tFreq = g_Freq / 1000000.0
                     ObjAccur.SetParameter(tFreq, g_Lev, g_Speed)
                     ret = ObjAccur.CalcAccurZPh(g_Z)
                     If Not ret Then
@@ -916,7 +916,7 @@ Public Class Form_Accur
                         Me.Btn_Calc.Enabled = True
                         Exit Sub
                     End If
-                    accur_z = CDbl(ObjAccur.AccurZ)
+                    accur_z = ObjAccur.AccurZ
                     If accur_z <= 0.0 Then
                         Me.Btn_Calc.Enabled = True
                         Exit Sub
@@ -1031,14 +1031,14 @@ Public Class Form_Accur
 
         Else '( IM3523, IM3536, IM3536_W01, M4291B1, M4291B2, M4291B1_ANA の時 ) 
 
-            accur_z = CDbl(GetMeasAccuracy(True))
+            accur_z = GetMeasAccuracy(True)
             If accur_z <= 0.0 Then
                 Me.Btn_Calc.Enabled = True
                 Exit Sub
             End If
 
             If g_Para <> MAIN_PARA.RDC Then
-                accur_ph = CDbl(GetMeasAccuracy(False))
+                accur_ph = GetMeasAccuracy(False)
                 ' A phase accuracy of 0, as in the zero first columns of the PH tables, also ends
                 ' here.
                 If accur_ph <= 0.0 Then
@@ -1327,7 +1327,7 @@ Public Class Form_Accur
 
         ' For Rdc, g_MeasSub holds the temperature T entered in the sub box. kt_j grows by 0.5 %
         ' of it, plus 0.02 per degree that g_Temp lies outside 18 to 28.
-        kt_j = Abs(CDbl(g_MeasSub) * 0.005) + 1
+        kt_j = Abs(g_MeasSub * 0.005) + 1
         temp = CDbl(g_Temp)
         Select Case temp
             Case Is > 28.0
@@ -1341,7 +1341,7 @@ Public Class Form_Accur
         ' 20: kt_j = 1.125 and the denominator is 1 + 0.0393·6.125 ≈ 1.2407, so the result is
         ' −100·0.0393·1.125/1.2407 ≈ −3.56.
         ret = -100.0 * a_p * kt_j / (1.0 + a_p * _
-                (CDbl(g_MeasSub) + kt_j - g_TempBase))
+                (g_MeasSub + kt_j - g_TempBase))
 
         Return ret
 
@@ -1728,8 +1728,8 @@ Public Class Form_Accur
         End If
 
         ret = Variable_lib.ConvToZPH2( _
-            dtemp, dtemp2, CDbl(Functions.StringToDouble(Tbx_ParaMain.Text, bstemp)), _
-            Cbx_Para.SelectedIndex, CDbl(Functions.StringToDouble(Tbx_Freq.Text, bstemp)))
+            dtemp, dtemp2, Functions.StringToDouble(Tbx_ParaMain.Text, bstemp), _
+            Cbx_Para.SelectedIndex, Functions.StringToDouble(Tbx_Freq.Text, bstemp))
         If ret Then
             ' The frequency text is passed without the MHz conversion, but the button is disabled
             ' for IM758X models.
