@@ -1708,14 +1708,13 @@ Public Class Form_Analyzer
 
     Private Sub SaveGraph()
         Dim FileName As String = ""
-        ' The default file name is the current timestamp.
-        Dim sFmt As String = Functions.ValueToString(DateTime.Now, "yyyy-MM-dd_HH-mm-ss")
-        Dim i As System.Windows.Forms.DataVisualization.Charting.ChartImageFormat
+        Dim ImageFormat As System.Windows.Forms.DataVisualization.Charting.ChartImageFormat
 
         ' The order of the filter entries fixes the FilterIndex mapping below.
         SaveFileDialog.Filter = "BMP (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|GIF (*.gif)|*.gif|PNG (*.png)|*.png"
         SaveFileDialog.Title = My.Resources.Saveas
-        SaveFileDialog.FileName = sFmt
+        ' The default file name is the current timestamp.
+        SaveFileDialog.FileName = Functions.ValueToString(DateTime.Now, "yyyy-MM-dd_HH-mm-ss")
         ' Cancelling the dialog writes nothing.
         If SaveFileDialog.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
             Exit Sub
@@ -1728,16 +1727,16 @@ Public Class Form_Analyzer
                 ' The format follows the chosen filter entry, not the typed extension: FilterIndex
                 ' is 1-based, with 1 for BMP, 2 for JPEG, 3 for GIF and 4 for PNG.
                 Case 1
-                    i = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Bmp
+                    ImageFormat = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Bmp
                 Case 2
-                    i = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Jpeg
+                    ImageFormat = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Jpeg
                 Case 3
-                    i = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Gif
+                    ImageFormat = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Gif
                 Case 4
-                    i = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png
+                    ImageFormat = System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png
             End Select
             Try
-                Chart1.SaveImage(FileName, i)
+                Chart1.SaveImage(FileName, ImageFormat)
             Catch ex As Exception
                 MessageBox.Show(My.Resources.ErrFileWrite, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
