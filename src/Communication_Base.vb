@@ -17,14 +17,14 @@ Public Class CommunicationDelegate
 
 #Region "Public Method"
     ''' <summary>
-    ''' Callbacks take an Integer and return a Boolean. In the shown code, Data is the running count
-    ''' of bytes received so far.
+    ''' Callbacks take an Integer and return a Boolean. The binary receives pass in Data the running
+    ''' count of bytes received so far.
     ''' </summary>
     Public Delegate Function DelegateFunction(ByVal Data As Integer) As Boolean
 
     ''' <summary>
-    ''' Runs the callback if one is set and returns False when none is set. The receive loops in the
-    ''' shown code ignore the result.
+    ''' Runs the callback if one is set and returns False when none is set. The receive loops ignore
+    ''' the result.
     ''' </summary>
     Public Function Execute(ByVal Data As Integer) As Boolean
         If Not NotifyFunction Is Nothing Then

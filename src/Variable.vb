@@ -1121,10 +1121,10 @@ Module Variable
     Public Const IM3533 As Integer = _MODEL.IM7585      '3   > "F1" MHz; any permutation of 2..4
     Public Const IM3536U As Integer = _MODEL.IM7587     '4  /
     Public Const IMXX As Integer = _MODEL.IM353301      '8  FREQ source + start/stop tab only (cf. ForceANAset)
-    Public Const IMPXX As Integer = _MODEL.IM3570       '5  weak evidence (LowZ shown, source free)
+    Public Const IMPXX As Integer = _MODEL.IM3570       '5  LowZ shown, source free
     Public Const IM3522 As Integer = _MODEL.IM3523      '6  no DC bias, no LowZ = Variable_lib's IM3523 exclusions
 
-    ' ---- used by Form_LCR_Set.vb (names do NOT match _MODEL; values from Form_LCR.vb twins) --
+    ' ---- used by Form_LCR_Set.vb (names do NOT match _MODEL; values as Form_LCR.vb's model checks) --
     Enum LCR
         IM7580 = _MODEL.IM7580A     '0 "F4" MHz
         IM7581 = _MODEL.IM7581      '1 "F5" MHz
@@ -1133,7 +1133,7 @@ Module Variable
         IM7587 = _MODEL.IM7587      '4
         IM3590 = _MODEL.IM3570      '5 no SYNC, DC level/limit editable, DC delay, no line freq
         IM3533 = _MODEL.IM3523      '6 no LOWZ, no DC bias, no DC LOWZ, no temp
-        IM7136 = _MODEL.IM3533      '7 \  "F3" Hz; only used together at Form_LCR_Set:1002,
+        IM7136 = _MODEL.IM3533      '7 \  "F3" Hz; only used together in Form_LCR_Set's InitFreq,
         IM3536 = _MODEL.IM353301    '8  > any permutation of 7, 8, 10 behaves the same
         IM3570 = _MODEL.IM3590      '10/
         IM7129 = _MODEL.IM3536      '9 DC ADJ, fixed DC level 1 V, no temp
