@@ -19,7 +19,7 @@ Public Class Form_LoadSetting
         Dim ii%
 
         ' Exit Sub skips allocating the per-panel lists, so the form must close here.
-        If Model <> 6 Then
+        If Model <> _MODEL.IM3523 Then
             MessageBox.Show(My.Resources.ModelErrorIM3523, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Close()
             Exit Sub
@@ -92,15 +92,15 @@ Public Class Form_LoadSetting
         ContMeasSettingData = InitialData.GetSection("ContMeasSetting")
         SubSettingData = InitialData.GetSection("SubSetting")
 
-        ' Slot 0 always takes both sections. Type 1 takes both, type 2 only common, type 3 only
-        ' adjust, and type 0 neither.
+        ' Slot 0 always takes both sections. ALL takes both, HARDWARE only common, ADJUST only
+        ' adjust, and OFF neither.
         For ii = 0 To PanelNum
-            If ii = 0 Or savetype(ii) = 1 Then
+            If ii = 0 Or savetype(ii) = _PANELTYPE.ALL Then
                 CommonSettingData(ii) = InitialData.GetSection("CommonSetting" & ValueToString(ii, "D"))
                 AdjustSettingData(ii) = InitialData.GetSection("AdjustSetting" & ValueToString(ii, "D"))
-            ElseIf savetype(ii) = 2 Then
+            ElseIf savetype(ii) = _PANELTYPE.HARDWARE Then
                 CommonSettingData(ii) = InitialData.GetSection("CommonSetting" & ValueToString(ii, "D"))
-            ElseIf savetype(ii) = 3 Then
+            ElseIf savetype(ii) = _PANELTYPE.ADJUST Then
                 AdjustSettingData(ii) = InitialData.GetSection("AdjustSetting" & ValueToString(ii, "D"))
             End If
         Next
@@ -114,20 +114,20 @@ Public Class Form_LoadSetting
 
         ' panels
         For ii = 1 To PanelNum
-            If savetype(ii) = 0 Then
+            If savetype(ii) = _PANELTYPE.OFF Then
                 Continue For
-            ElseIf savetype(ii) = 1 Then ' full-save
+            ElseIf savetype(ii) = _PANELTYPE.ALL Then ' full-save
                 If Not LoadSetting(CommonSettingData(ii)) Then
                     validFlag = False
                 End If
                 If Not LoadSetting(AdjustSettingData(ii)) Then
                     validFlag = False
                 End If
-            ElseIf savetype(ii) = 2 Then ' simple-save
+            ElseIf savetype(ii) = _PANELTYPE.HARDWARE Then ' simple-save
                 If Not LoadSetting(CommonSettingData(ii)) Then
                     validFlag = False
                 End If
-            ElseIf savetype(ii) = 3 Then ' offset-save
+            ElseIf savetype(ii) = _PANELTYPE.ADJUST Then ' offset-save
                 If Not LoadSetting(AdjustSettingData(ii)) Then
                     validFlag = False
                 End If
@@ -144,7 +144,7 @@ Public Class Form_LoadSetting
         ' after the second one is switched off, and later panels are not queried.
         Communication.Send(":MODE CONT")
         For ii = 1 To PanelNum
-            If savetype(ii) = 1 Or savetype(ii) = 2 Then
+            If savetype(ii) = _PANELTYPE.ALL Or savetype(ii) = _PANELTYPE.HARDWARE Then
                 If Communication.SendAndReceive(":CONT:EXEC? " & ValueToString(ii, "D"), activeStatus, TimeoutDefault, True) Then
                     If activeStatus = "ON" Then
                         Communication.Send(":CONT:EXEC " & ValueToString(ii, "D") & ",OFF")
@@ -198,12 +198,10 @@ Public Class Form_LoadSetting
     ''' not stop the remaining commands. An empty list returns True.
     ''' </summary>
     Private Function LoadSetting(ByRef SettingDataList As List(Of KeyValuePair(Of String, String))) As Boolean
-        Dim CommandString As String
         LoadSetting = True
 
         For Each kvp As KeyValuePair(Of String, String) In SettingDataList
-            CommandString = kvp.Key & " " & kvp.Value
-            Communication.Send(CommandString)
+            Communication.Send(kvp.Key & " " & kvp.Value)
             If Not CheckCommandErr() Then
                 LoadSetting = False
             End If

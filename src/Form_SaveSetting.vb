@@ -8,7 +8,7 @@ Public Class Form_SaveSetting
 
     Private Sub Form_SaveSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If Model <> 6 Then
+        If Model <> _MODEL.IM3523 Then
             MessageBox.Show(My.Resources.ModelErrorIM3523, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Close()
             Exit Sub
