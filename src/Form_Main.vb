@@ -63,17 +63,17 @@ Public Class Form_Main
         If PortOpen() Then
             If CheckMode(m) Then
                 Me.Visible = False
-                ' This selects on mode, not on m. Modes 0 and 2 both open Form_LCR.
+                ' This selects on mode, not on m. The LCR and transformer modes both open Form_LCR.
                 Select Case mode
-                    Case 0
+                    Case _MODE.LCR
                         Form_LCR.ShowDialog()
                         ' Disposing the default instance means the next access creates a new form,
                         ' so each visit starts fresh.
                         Form_LCR.Dispose()
-                    Case 2
+                    Case _MODE.TRANSFORMER
                         Form_LCR.ShowDialog()
                         Form_LCR.Dispose()
-                    Case 1
+                    Case _MODE.ANALYZER
                         Form_Analyzer.ShowDialog()
                         Form_Analyzer.Dispose()
                 End Select
@@ -328,17 +328,17 @@ L0:
 
     Private Sub Btn_LCR_Click(sender As Object, e As EventArgs) Handles Btn_LCR.Click
 
-        Call StartApp(0)
+        Call StartApp(_MODE.LCR)
     End Sub
 
     Private Sub Btn_Analyzer_Click(sender As Object, e As EventArgs) Handles Btn_Analyzer.Click
 
-        Call StartApp(1)
+        Call StartApp(_MODE.ANALYZER)
     End Sub
 
     Private Sub Btn_Trans_Click(sender As Object, e As EventArgs) Handles Btn_Trans.Click
 
-        Call StartApp(2)
+        Call StartApp(_MODE.TRANSFORMER)
     End Sub
 
     Private Sub Btn_update_Click(sender As Object, e As EventArgs) Handles Btn_update.Click

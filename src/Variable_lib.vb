@@ -377,22 +377,22 @@ Partial Module Variable_lib
     Public Function CheckMode(ByVal m As Integer) As Boolean
         Dim BoolRtn As Boolean = False
 
-        ' Only IM758X models accept mode 0 (LCR) or 1 (DCR). Mode 2 and any other value always
-        ' return False. mode is written only when the check passes.
+        ' Only IM758X models accept the LCR or analyzer mode. The transformer mode and any other
+        ' value always return False. mode is written only when the check passes.
         Select Case m
-            Case 0 'LCR mode
+            Case Variable._MODE.LCR
                 If Variable.Model = Variable._MODEL.ZC7_IM7580A Or Variable.Model = Variable._MODEL.ZC7_IM7581 Or _
                    Variable.Model = Variable._MODEL.ZC7_IM7583 Or Variable.Model = Variable._MODEL.ZC7_IM7585 Or _
                    Variable.Model = Variable._MODEL.ZC7_IM7587 Then
                     BoolRtn = True
                 End If
-            Case 1 'DCR mode
+            Case Variable._MODE.ANALYZER
                 If Variable.Model = Variable._MODEL.ZC7_IM7580A Or Variable.Model = Variable._MODEL.ZC7_IM7581 Or _
                    Variable.Model = Variable._MODEL.ZC7_IM7583 Or Variable.Model = Variable._MODEL.ZC7_IM7585 Or _
                    Variable.Model = Variable._MODEL.ZC7_IM7587 Then
                     BoolRtn = True
                 End If
-            Case 2 ' Transient mode
+            Case Variable._MODE.TRANSFORMER
         End Select
 
         If BoolRtn = True Then
