@@ -60,7 +60,7 @@ Partial Module Variable_lib
     Public Sub ExecTrg(ByVal no As Integer)
         ' Only transient (ANA) mode sends a trigger number; in every other mode no is ignored.
         Select Case mode
-            Case Variable._MODE.ANA
+            Case Variable._MODE.TRANSFORMER
                 ExecTrgTrans(no)
             Case Else
                 ExecTrgLCR()
@@ -356,9 +356,9 @@ Partial Module Variable_lib
                 Case modeStr(0)
                     Variable.mode = Variable._MODE.LCR
                 Case modeStr(1)
-                    Variable.mode = Variable._MODE.DCR
+                    Variable.mode = Variable._MODE.ANALYZER
                 Case modeStr(2)
-                    Variable.mode = Variable._MODE.ANA
+                    Variable.mode = Variable._MODE.TRANSFORMER
                 Case Else
             End Select
         Else ' Error occurs
@@ -454,7 +454,7 @@ Partial Module Variable_lib
             ' These numbers are indexes into paracmd, the table SetParameter_Trans and
             ' GetParameter_Trans use in transient mode. Slots 0 and 1 hold the same value, as they
             ' do after SetParameter_Trans.
-            Case Variable._MODE.ANA
+            Case Variable._MODE.TRANSFORMER
                 Variable.para(0) = 11
                 Variable.para(1) = 11
                 Variable.para(2) = 19
@@ -1266,7 +1266,7 @@ Partial Module Variable_lib
                     Case Else
                         Return paralabel_IM3570
                 End Select
-            Case Variable._MODE.ANA
+            Case Variable._MODE.TRANSFORMER
                 Select Case no
                     Case 0
                         Return paralabel_TransL
@@ -1275,7 +1275,7 @@ Partial Module Variable_lib
                     Case Else
                         Return paralabel_Trans
                 End Select
-            Case Variable._MODE.DCR
+            Case Variable._MODE.ANALYZER
                 Select Case Variable.Model
                     Case Variable._MODEL.ZC_IM3570
                         Return paralabel_Ana_IM3570
@@ -1374,9 +1374,9 @@ Partial Module Variable_lib
                     Case Else
                         Return 3
                 End Select
-            Case Variable._MODE.ANA
+            Case Variable._MODE.TRANSFORMER
                 Return 2
-            Case Variable._MODE.DCR
+            Case Variable._MODE.ANALYZER
                 Return 1
         End Select
     End Function
