@@ -627,7 +627,7 @@ Public Class Form_Analyzer
             'リニアから対数に変わった場合
             If Chart1.ChartAreas("ChartArea1").AxisX.IsLogarithmic Then
                 'マイナスデータが含まれていると、描画が崩れる
-                If Not Variable_lib.CheckMinus(-1) Then
+                If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.POINT) Then
                     System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinearX, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                     Chart1.ChartAreas("ChartArea1").AxisX.IsLogarithmic = 0
                     Select Case Variable.Model
@@ -645,7 +645,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(0) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA1) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear1, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
                             End If
@@ -655,7 +655,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea2").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・・
-                            If Not Variable_lib.CheckMinus(1) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA2) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear2, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea2").AxisY.IsLogarithmic = 0
                                 ' ChartArea3 drops to linear together with ChartArea2, so its
@@ -668,7 +668,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(2) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA3) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear3, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic = 0
                             End If
@@ -678,7 +678,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea2").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・・
-                            If Not Variable_lib.CheckMinus(3) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA4) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear4, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea2").AxisY2.IsLogarithmic = 0
                                 Chart1.ChartAreas("ChartArea3").AxisY2.IsLogarithmic = 0
@@ -690,7 +690,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(0) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA1) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear1, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
                             End If
@@ -700,7 +700,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(1) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA2) Then
                                 System.Windows.Forms.MessageBox.Show(My.Resources.ChangeLinear2, My.Resources.AppName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
                                 Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic = 0
                             End If
@@ -1299,7 +1299,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(0) Then Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA1) Then Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
                         End If
                         If Not Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             If Variable.para1_max > Variable.para1_min Then
@@ -1359,7 +1359,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea2").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・・
-                            If Not Variable_lib.CheckMinus(1) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA2) Then
                                 Chart1.ChartAreas("ChartArea2").AxisY.IsLogarithmic = 0
                                 Chart1.ChartAreas("ChartArea3").AxisY.IsLogarithmic = 0
                             End If
@@ -1412,7 +1412,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(2) Then Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic = 0
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA3) Then Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic = 0
                         End If
                         If Not Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic Then
                             If Variable.para3_max > Variable.para3_min Then
@@ -1457,7 +1457,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea2").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・・
-                            If Not Variable_lib.CheckMinus(3) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA4) Then
                                 Chart1.ChartAreas("ChartArea2").AxisY2.IsLogarithmic = 0
                                 Chart1.ChartAreas("ChartArea3").AxisY2.IsLogarithmic = 0
                             End If
@@ -1511,7 +1511,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(0) Then Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA1) Then Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic = 0
                         End If
                         If Not Chart1.ChartAreas("ChartArea1").AxisY.IsLogarithmic Then
                             If Variable.para1_max > Variable.para1_min Then
@@ -1559,7 +1559,7 @@ Public Class Form_Analyzer
                         'リニアから対数に変わった場合
                         If Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic Then
                             'マイナスデータが含まれていると、描画が崩れる為・・
-                            If Not Variable_lib.CheckMinus(1) Then
+                            If Not Variable_lib.CheckMinus(Variable._SWEEPPARA.PARA2) Then
                                 Chart1.ChartAreas("ChartArea1").AxisY2.IsLogarithmic = 0
                             End If
                         End If

@@ -129,13 +129,9 @@ Partial Module Variable_lib
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetMeasure(ByRef val As String) As Boolean
-        Dim BoolRtn As Boolean = False
-
         ' The timeout argument is far larger than the TimeoutDefault that the setting queries
         ' pass, so this call waits much longer for a reply.
-        BoolRtn = Communication.SendAndReceive(":MEAS?", val, TimeoutForever, True)
-
-        Return BoolRtn
+        Return Communication.SendAndReceive(":MEAS?", val, TimeoutForever, True)
     End Function
 
     ''' <summary>
@@ -2943,9 +2939,9 @@ Partial Module Variable_lib
     Public Function SetAveNum(ByVal val As Decimal) As Boolean
         Dim BoolRtn As Boolean = False
 
-        ' The stored count is widened with CDec so that it compares exactly with the Decimal
-        ' argument. The count is sent with no decimals.
-        If CDec(Variable.ave_num) <> val Then
+        ' The stored count widens to Decimal, so it compares exactly with the Decimal argument.
+        ' The count is sent with no decimals.
+        If Variable.ave_num <> val Then
             Select Case Variable.Model
                 Case Variable._MODEL.BT_IM3523
                     Communication.Send(":RANG:SYNC:AVER ALL, " & ValueToString(val, "F0"))
@@ -3010,7 +3006,7 @@ Partial Module Variable_lib
             Return False
         End If
 
-        If CDec(Variable.ave_num_dc) <> val Then
+        If Variable.ave_num_dc <> val Then
             Select Case Variable.Model
                 Case Variable._MODEL.BT_IM3523
                     Communication.Send(":DCR:RANG:SYNC:AVER ALL, " & ValueToString(val, "F0"))
@@ -4639,9 +4635,10 @@ Partial Module Variable_lib
 
         ' In list set mode the point column is not checked and the result is True. Otherwise the
         ' result is True only when every value of the chosen column over the first sweep_num
-        ' points is above zero, and zero counts as not positive. para -1 selects the point and 0
-        ' to 3 the four parameters. Any other para value, or a point count of 0, returns True.
-        If para = -1 And Variable.Sweep.sweep_set_mode = Variable._SWEEPSET.LIST Then
+        ' points is above zero, and zero counts as not positive. para POINT selects the point and
+        ' PARA1 to PARA4 the four parameters. Any other para value, or a point count of 0, returns
+        ' True.
+        If para = Variable._SWEEPPARA.POINT And Variable.Sweep.sweep_set_mode = Variable._SWEEPSET.LIST Then
             Return True
         End If
 
@@ -4656,27 +4653,27 @@ Partial Module Variable_lib
 
         For i As Integer = 0 To smp - 1
             Select Case para
-                Case -1
+                Case Variable._SWEEPPARA.POINT
                     If Variable.SweepMeas(i).point <= 0 Then
                         BoolRtn = False
                         Exit For
                     End If
-                Case 0
+                Case Variable._SWEEPPARA.PARA1
                     If Variable.SweepMeas(i).para1 <= 0 Then
                         BoolRtn = False
                         Exit For
                     End If
-                Case 1
+                Case Variable._SWEEPPARA.PARA2
                     If Variable.SweepMeas(i).para2 <= 0 Then
                         BoolRtn = False
                         Exit For
                     End If
-                Case 2
+                Case Variable._SWEEPPARA.PARA3
                     If Variable.SweepMeas(i).para3 <= 0 Then
                         BoolRtn = False
                         Exit For
                     End If
-                Case 3
+                Case Variable._SWEEPPARA.PARA4
                     If Variable.SweepMeas(i).para4 <= 0 Then
                         BoolRtn = False
                         Exit For
