@@ -33,7 +33,7 @@ Public Class AnalyzerTest
 
     Private Shared Function Query(command As String) As String
         Dim reply As String = ""
-        Variable.Communication.SendAndReceive(command, reply, 5000)
+        Variable.Communication.SendAndReceive(command, reply, Variable.TimeoutDefault)
         Return reply.Trim()
     End Function
 

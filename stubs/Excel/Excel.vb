@@ -131,25 +131,25 @@ Namespace Excel
     ''' <summary>One cell (1-based row and column).</summary>
     Public Class Range
         Private ReadOnly sheet As Worksheet
-        Private ReadOnly r As Integer
-        Private ReadOnly c As Integer
+        Private ReadOnly rowNumber As Integer
+        Private ReadOnly columnNumber As Integer
 
         Friend Sub New(owner As Worksheet, row As Integer, column As Integer)
             sheet = owner
-            r = row
-            c = column
+            rowNumber = row
+            columnNumber = column
         End Sub
 
         Public WriteOnly Property Value As Object
             Set(v As Object)
-                While sheet.Rows.Count < r
+                While sheet.Rows.Count < rowNumber
                     sheet.Rows.Add(New List(Of Object))
                 End While
-                Dim row As List(Of Object) = sheet.Rows(r - 1)
-                While row.Count < c
+                Dim row As List(Of Object) = sheet.Rows(rowNumber - 1)
+                While row.Count < columnNumber
                     row.Add(Nothing)
                 End While
-                row(c - 1) = v
+                row(columnNumber - 1) = v
                 sheet.Book.Changed()
             End Set
         End Property

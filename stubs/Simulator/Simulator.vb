@@ -133,11 +133,11 @@ Module Program
         Dim sp As Integer = cmd.IndexOf(" "c)
         Dim head As String = If(sp < 0, cmd, cmd.Substring(0, sp)).ToUpperInvariant().TrimStart(":"c)
         Dim arg As String = If(sp < 0, "", cmd.Substring(sp + 1).Trim())
-        Dim a() As String = arg.Split(","c)
-        For i As Integer = 0 To a.Length - 1
-            a(i) = a(i).Trim()
+        Dim args() As String = arg.Split(","c)
+        For i As Integer = 0 To args.Length - 1
+            args(i) = args(i).Trim()
         Next
-        Dim q As Boolean = head.EndsWith("?")
+        Dim isQuery As Boolean = head.EndsWith("?")
         Dim parts() As String = head.TrimEnd("?"c).Split(":"c)
         For i As Integer = 0 To parts.Length - 1
             parts(i) = ShortForm(parts(i))
@@ -155,7 +155,7 @@ Module Program
             Case "TRAN:TERM" : reply = "0"
             Case "FORM:DAT", "FORM:LONG", "HEAD"
                 w = Word(arg, If(key = "FORM:DAT", {"ASCII", "REAL"}, {"ON", "OFF"}))
-                If q Then
+                If isQuery Then
                     reply = If(key = "HEAD", Head, If(key = "FORM:LONG", FormLong, FormData))
                 ElseIf w Is Nothing Then
                     ok = False
@@ -168,15 +168,15 @@ Module Program
                 End If
             Case "MOD"
                 w = Word(arg, "LCR", "ANALYZER")
-                If q Then reply = Mode Else If w Is Nothing Then ok = False Else Mode = w
+                If isQuery Then reply = Mode Else If w Is Nothing Then ok = False Else Mode = w
             Case "MEAS:ITEM"
-                If q Then reply = MeasItem Else If a.Length = 2 AndAlso Num(a(0), v) AndAlso Num(a(1), v) Then MeasItem = arg Else ok = False
+                If isQuery Then reply = MeasItem Else If args.Length = 2 AndAlso Num(args(0), v) AndAlso Num(args(1), v) Then MeasItem = arg Else ok = False
             Case "MEAS:VAL"
-                If q Then reply = MeasVal Else If Num(arg, v) AndAlso v >= 0 AndAlso v <= 255 Then MeasVal = CInt(v).ToString() Else ok = False
+                If isQuery Then reply = MeasVal Else If Num(arg, v) AndAlso v >= 0 AndAlso v <= 255 Then MeasVal = CInt(v).ToString() Else ok = False
             Case "PAR1", "PAR2", "PAR3", "PAR4"
                 Dim slot As Integer = CInt(key.Substring(3)) - 1
                 w = Word(arg, ParNames)
-                If q Then
+                If isQuery Then
                     reply = Par(Mode)(slot)
                 ElseIf w Is Nothing OrElse (Mode = "LCR" AndAlso Array.IndexOf(ParNames, w) > 14) Then
                     ok = False
@@ -184,24 +184,24 @@ Module Program
                     Par(Mode)(slot) = w
                 End If
             Case "FREQ"
-                If q Then reply = Txt(Freq) Else ok = SetNum(arg, FreqMin, FreqMax, Freq)
+                If isQuery Then reply = Txt(Freq) Else ok = SetNum(arg, FreqMin, FreqMax, Freq)
             Case "LEV"
                 w = Word(arg, "P", "V", "I")
-                If q Then reply = Lev Else If w Is Nothing Then ok = False Else Lev = w
+                If isQuery Then reply = Lev Else If w Is Nothing Then ok = False Else Lev = w
             Case "LEV:POW"
-                If q Then reply = Txt(Pow) Else ok = SetNum(arg, -40, PowMax, Pow)
+                If isQuery Then reply = Txt(Pow) Else ok = SetNum(arg, -40, PowMax, Pow)
             Case "LEV:VOLT"
-                If q Then reply = Txt(Volt) Else ok = SetNum(arg, 0.004, VoltMax, Volt)
+                If isQuery Then reply = Txt(Volt) Else ok = SetNum(arg, 0.004, VoltMax, Volt)
             Case "LEV:CURR"
-                If q Then reply = Txt(Curr) Else ok = SetNum(arg, 0.00009, CurrMax, Curr)
+                If isQuery Then reply = Txt(Curr) Else ok = SetNum(arg, 0.00009, CurrMax, Curr)
             Case "TRIG"
                 w = Word(arg, "INTERNAL", "EXTERNAL")
-                If q Then reply = Trig Else If w Is Nothing Then ok = False Else Trig = w
+                If isQuery Then reply = Trig Else If w Is Nothing Then ok = False Else Trig = w
             Case "SPE"
                 w = Word(arg, "FAST", "MEDIUM", "SLOW", "SLOW2")
-                If q Then reply = Speed Else If w Is Nothing Then ok = False Else Speed = w
+                If isQuery Then reply = Speed Else If w Is Nothing Then ok = False Else Speed = w
             Case "AVER"
-                If q Then
+                If isQuery Then
                     reply = Aver.ToString()
                 ElseIf arg.ToUpperInvariant() = "OFF" Then
                     Aver = 1
@@ -211,31 +211,31 @@ Module Program
                     ok = False
                 End If
             Case "TRIG:DEL"
-                If q Then reply = Txt(TrigDelay) Else ok = SetNum(arg, 0, 9, TrigDelay)
+                If isQuery Then reply = Txt(TrigDelay) Else ok = SetNum(arg, 0, 9, TrigDelay)
             Case "SSO"
                 w = Word(arg, "ON", "OFF")
-                If q Then reply = Sso Else If w Is Nothing Then ok = False Else Sso = w
+                If isQuery Then reply = Sso Else If w Is Nothing Then ok = False Else Sso = w
             Case "SSO:WAIT"
-                If q Then reply = Txt(SsoWait) Else ok = SetNum(arg, 0, 9, SsoWait)
+                If isQuery Then reply = Txt(SsoWait) Else ok = SetNum(arg, 0, 9, SsoWait)
             Case "SWE:MAIN:SOUR"
                 w = Word(arg, Sources)
-                If q Then reply = SweSource Else If w Is Nothing Then ok = False Else SweSource = w
+                If isQuery Then reply = SweSource Else If w Is Nothing Then ok = False Else SweSource = w
             Case "SWE:TRIG"
                 w = Word(arg, "SEQUENTIAL", "REPEAT", "STEP")
-                If q Then reply = SweTrig Else If w Is Nothing Then ok = False Else SweTrig = w
+                If isQuery Then reply = SweTrig Else If w Is Nothing Then ok = False Else SweTrig = w
             Case "SWE:PDEL"
-                If q Then reply = Txt(PointDelay) Else ok = SetNum(arg, 0, 9, PointDelay)
+                If isQuery Then reply = Txt(PointDelay) Else ok = SetNum(arg, 0, 9, PointDelay)
             Case "SEGM"
                 ' Segment sweeps are not simulated; only OFF is accepted.
-                If q Then reply = Segm Else ok = (Word(arg, "OFF") IsNot Nothing)
+                If isQuery Then reply = Segm Else ok = (Word(arg, "OFF") IsNot Nothing)
             Case "GRAP:COL"
                 Dim k As Double
-                If Not q OrElse a.Length <> 2 OrElse Not Num(a(1), k) OrElse k < 1 OrElse k > 4 Then ok = False Else reply = Colors(CInt(k) - 1)
+                If Not isQuery OrElse args.Length <> 2 OrElse Not Num(args(1), k) OrElse k < 1 OrElse k > 4 Then ok = False Else reply = Colors(CInt(k) - 1)
             Case "GRAP:SCAL"
-                If q Then reply = Lists(SweSource).Scale Else ok = False
+                If isQuery Then reply = Lists(SweSource).Scale Else ok = False
             Case "GRAP:AUT"
             Case "LIST:STAR:STOP", "LIST:CENT", "LIST:STAR:STEP", "LIST:INT"
-                If q Then reply = ListReply(key, Lists(SweSource)) Else ok = SetList(key, a)
+                If isQuery Then reply = ListReply(key, Lists(SweSource)) Else ok = SetList(key, args)
             Case "MON"
                 Dim z As Double = Impedance(Freq)(0)
                 Dim volts As Double = LevelVolts(Lev, If(Lev = "P", Pow, If(Lev = "V", Volt, Curr)), z)
@@ -244,7 +244,7 @@ Module Program
                 reply = If(Mode = "LCR", MeasureLcr(), MeasureSweep())
             Case "HCOP:DAT"
                 w = Word(arg, "COLOR", "MONOCHROME")
-                If q AndAlso w IsNot Nothing Then
+                If isQuery AndAlso w IsNot Nothing Then
                     Dim img As Byte() = HardCopy(w = "MONOCHROME")
                     Dim len As String = img.Length.ToString()
                     Dim hdr As Byte() = Encoding.ASCII.GetBytes("#" & len.Length & len)
@@ -265,7 +265,7 @@ Module Program
             Esr = Esr Or 16
             Return Nothing
         End If
-        If reply Is Nothing OrElse Not q Then Return Nothing
+        If reply Is Nothing OrElse Not isQuery Then Return Nothing
         Return Encoding.ASCII.GetBytes(reply & vbCrLf)
     End Function
 
