@@ -36,9 +36,7 @@ Public Class Form_Analyzer_Set
         ' first page, and copying from it would lose the rest.
         If SweepTabPageList.Count = 0 Then
             For Index = 0 To Tab_ANA_sweeppoint.TabPages.Count - 1
-                Dim TabPage As New TabPage
-                TabPage = Tab_ANA_sweeppoint.TabPages(Index)
-                SweepTabPageList.Add(TabPage)
+                SweepTabPageList.Add(Tab_ANA_sweeppoint.TabPages(Index))
             Next
         End If
 

@@ -323,14 +323,10 @@ Public Class Form_LCR_SweepPoint
 
     ' 周波数を各レンジのステップに丸めた文字列を取得
     Private Function SetValueStepFreq(val As Double) As String
-        ' rangeNum holds Variable.Model, so the cases below select by model, not by a measurement
-        ' range.
-        Dim rangeNum As Integer
         Dim sval As String = ""
 
         ' 各レンジ範囲に応じてステップ変更
-        rangeNum = Variable.Model
-        Select Case rangeNum
+        Select Case Variable.Model
             ' Rounds in thousands to 4 places, which gives a 0.1 step below 10000. The same method
             ' gives a 1 step below 100000, a 10 step below 1000000, and a 100 step below 10000000
             ' after dividing by 1000000. Example: 123456 becomes 123.456, then 123.46, then
