@@ -100,9 +100,9 @@ Public Class Form_Analyzer_Graph
                 End Select
             Case Else
 
-                ' When main_source is 4, the X axis is forced to linear and the user cannot change
-                ' it. This writes to the chart even during Load.
-                If Variable.Sweep.main_source = 4 Then
+                ' When main_source is DC bias, the X axis is forced to linear and the user cannot
+                ' change it. This writes to the chart even during Load.
+                If Variable.Sweep.main_source = Variable._SWEEP_MAIN.DCBIAS Then
                     Form_Analyzer.Chart1.ChartAreas("ChartArea1").AxisX.IsLogarithmic = False
                     Cbx_ANA_Graph_x_scale.Enabled = False
                 Else

@@ -230,7 +230,7 @@ Public Class Form_MeasRange
 
         ' Index 4 selects "IM7587", the last entry of fixedmodel. It must stay below the item
         ' count or the SelectedIndex assignment throws.
-        Variable.Model = 4
+        Variable.Model = _MODEL.IM7587
 
         'Modelコンボボックスの設定
         Cbx_Model.Items.Clear()                      'Modelコンボボックスをクリア
@@ -463,34 +463,34 @@ Public Class Form_MeasRange
                 End If
 
                 'LS
-                If (ConvToPara(g_Zmin, 90, g_LSmin, theta, 3, g_Freq) = False) Then
+                If (ConvToPara(g_Zmin, PHASE_L, g_LSmin, theta, 3, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
-                If (ConvToPara(g_Zmax, 90, g_LSmax, theta, 3, g_Freq) = False) Then
+                If (ConvToPara(g_Zmax, PHASE_L, g_LSmax, theta, 3, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
 
                 'LP
-                If (ConvToPara(g_Zmin, 90, g_LPmin, theta, 4, g_Freq) = False) Then
+                If (ConvToPara(g_Zmin, PHASE_L, g_LPmin, theta, 4, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
-                If (ConvToPara(g_Zmax, 90, g_LPmax, theta, 4, g_Freq) = False) Then
+                If (ConvToPara(g_Zmax, PHASE_L, g_LPmax, theta, 4, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
 
                 'CS
-                If (ConvToPara(g_Zmin, -90, g_CSmin, theta, 1, g_Freq) = False) Then
+                If (ConvToPara(g_Zmin, PHASE_C, g_CSmin, theta, 1, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
-                If (ConvToPara(g_Zmax, -90, g_CSmax, theta, 1, g_Freq) = False) Then
+                If (ConvToPara(g_Zmax, PHASE_C, g_CSmax, theta, 1, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
 
                 'CP
-                If (ConvToPara(g_Zmin, -90, g_CPmin, theta, 2, g_Freq) = False) Then
+                If (ConvToPara(g_Zmin, PHASE_C, g_CPmin, theta, 2, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
-                If (ConvToPara(g_Zmax, -90, g_CPmax, theta, 2, g_Freq) = False) Then
+                If (ConvToPara(g_Zmax, PHASE_C, g_CPmax, theta, 2, g_Freq) = False) Then
                     GoTo ENDPROC
                 End If
 
