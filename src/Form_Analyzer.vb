@@ -54,9 +54,9 @@ Public Class Form_Analyzer
 
         Call Variable.CheckCommandErr()
 
-        Call Variable_lib.SetDataFormat(0)
-        Call Variable_lib.SetLongFormat(0)
-        Call Variable_lib.SetHeader(0)
+        Call Variable_lib.SetDataFormat(_DATAFORMAT.ASCII)
+        Call Variable_lib.SetLongFormat(_OFF)
+        Call Variable_lib.SetHeader(_OFF)
         Call Variable_lib.SetMode(Variable.modeStr(1))
         Call Variable_lib.SetMeasItem(0, 0, 0)
         ' The value is saved only when GetMeasVal succeeds. FormClosed writes it back over the

@@ -38,9 +38,9 @@ Partial Public Class Form_LCR
         Me.Cursor = Cursors.WaitCursor
         CheckCommandErr()
 
-        SetDataFormat(0)
-        SetLongFormat(0)
-        SetHeader(0)
+        SetDataFormat(_DATAFORMAT.ASCII)
+        SetLongFormat(_OFF)
+        SetHeader(_OFF)
         SetMode(modeStr(mode))
 
         ' Measurement items are set only in LCR mode.

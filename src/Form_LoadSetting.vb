@@ -39,7 +39,7 @@ Public Class Form_LoadSetting
         Tbx_IF.Text = ifStr(Communication.InterfaceType)
         CheckCommandErr()
 
-        SetHeader(0)
+        SetHeader(_OFF)
     End Sub
 
     '********************************************************************************

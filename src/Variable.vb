@@ -745,7 +745,7 @@ Module Variable
                 Select Case status
                     Case IM758X_NO_ERR
                         value = ConvertExp(value)
-                    Case "1"
+                    Case IM758X_NOMEAS
                         value = ""
                         display = False
                     Case IM758X_REFERR
