@@ -98,8 +98,8 @@ Public Class Communication_LAN
         Dim result As Boolean = True
 
         Try
-            ' Close releases the client even when already disconnected. Calling this before Open finds TcpClient
-            ' Nothing, which is caught and reported as False.
+            ' Close releases the client even when already disconnected. Calling this before Open
+            ' finds TcpClient Nothing, which is caught and reported as False.
             TcpClient.Close()
             result = True
 

@@ -1185,7 +1185,8 @@ Public Class Form_Analyzer
             Return False
         End If
 
-        ' Clears the previous sweep once the read has succeeded, so stale values never mix with new ones.
+        ' Clears the previous sweep once the read has succeeded, so stale values never mix with
+        ' new ones.
         Call InitSweepMeas()
         Variable.sweepcount = 0
 
