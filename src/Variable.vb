@@ -915,10 +915,10 @@ Module Variable
         If value.IndexOf("E") >= 0 Then
             strExp = Strings.Right(value, 4)
             ' An exponent missing from expStr, such as "E-04" or a three-digit exponent, leaves
-            ' num at -1, and the isoStr lookup throws IndexOutOfRangeException.
+            ' num at -1, and the value then passes through unchanged.
             num = Array.IndexOf(expStr, strExp)
             ' Replace acts on every occurrence of the four characters, not just the trailing one.
-            value = value.Replace(strExp, isoStr(num))
+            If num >= 0 Then value = value.Replace(strExp, isoStr(num))
         End If
 
         Return value
