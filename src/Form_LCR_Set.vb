@@ -1408,7 +1408,8 @@ Public Class Form_LCR_Set
 
 #Region " Apply "
     ''' <summary>
-    ''' Writes the AC settings first, then the DC settings in LCR mode only. The cursor is restored
+    ''' Writes the AC settings first, then the DC settings in LCR mode only. A number box whose text
+    ''' does not parse is not written, so that setting keeps its value. The cursor is restored
     ''' before the dialog closes.
     ''' </summary>
     Private Sub Btn_LCR_set_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_LCR_set_OK.Click
@@ -1418,15 +1419,18 @@ Public Class Form_LCR_Set
         Btn_LCR_set_OK.Enabled = False
         Btn_LCR_set_Cancel.Enabled = False
 
-        Dim bad As Boolean
+        Dim parsed As Boolean
+        Dim value As Double
         '*** AC ***
         '--- freq ---
         Select Case Variable.Model
             Case Variable.LCR.IM7580, Variable.LCR.IM7581, Variable.LCR.IM7583, Variable.LCR.IM7585, Variable.LCR.IM7587
                 ' The text is in MHz for these models. For example, "1.5" becomes 1,500,000 Hz.
-                Variable_lib.SetFreq(Functions.StringToDouble(Tbx_LCR_FREQ.Text, bad) * (1000 ^ 2))
+                value = Functions.StringToDouble(Tbx_LCR_FREQ.Text, parsed) * (1000 ^ 2)
+                If parsed Then Variable_lib.SetFreq(value)
             Case Else
-                Variable_lib.SetFreq(Functions.StringToDouble(Tbx_LCR_FREQ.Text, bad))
+                value = Functions.StringToDouble(Tbx_LCR_FREQ.Text, parsed)
+                If parsed Then Variable_lib.SetFreq(value)
         End Select
 
         Select Case Variable.Model
@@ -1452,13 +1456,16 @@ Public Class Form_LCR_Set
                 Select Case Cbx_LCR_LEVEL.SelectedIndex
                     Case Variable.LEVEL_IM758X.VOLT, Variable.LEVEL_IM758X.CURR
                         ' Reverses the ×1000 display scaling. For example, "50" becomes 0.05.
-                        Variable_lib.SetLevelVal(Functions.StringToSingle(Tbx_LCR_LEVEL.Text, bad) / 1000)
+                        value = Functions.StringToSingle(Tbx_LCR_LEVEL.Text, parsed) / 1000
+                        If parsed Then Variable_lib.SetLevelVal(value)
 
                     Case Else
-                        Variable_lib.SetLevelVal(Functions.StringToSingle(Tbx_LCR_LEVEL.Text, bad))
+                        value = Functions.StringToSingle(Tbx_LCR_LEVEL.Text, parsed)
+                        If parsed Then Variable_lib.SetLevelVal(value)
                 End Select
             Case Else
-                Variable_lib.SetLevelVal(Functions.StringToSingle(Tbx_LCR_LEVEL.Text, bad))
+                value = Functions.StringToSingle(Tbx_LCR_LEVEL.Text, parsed)
+                If parsed Then Variable_lib.SetLevelVal(value)
         End Select
 
         '--- limit ---
@@ -1469,14 +1476,16 @@ Public Class Form_LCR_Set
                 Variable_lib.SetLimit(Cbx_LCR_LIMIT.SelectedIndex)
                 ' The limit value is sent whether the limit is ON or OFF, unlike the DC bias and
                 ' sync times below.
-                Variable_lib.SetLimitVal(Functions.StringToSingle(Tbx_LCR_LIMIT.Text, bad))
+                value = Functions.StringToSingle(Tbx_LCR_LIMIT.Text, parsed)
+                If parsed Then Variable_lib.SetLimitVal(value)
 
                 '--- dc ---
                 Variable_lib.SetDcBias(Cbx_LCR_DCBIAS.SelectedIndex)
                 ' Like the range check, this reads the stored state after SetDcBias, not the
                 ' combo.
                 If Variable.dc_bias = Variable._ON Then
-                    Variable_lib.SetDcBiasLevel(Functions.StringToSingle(Tbx_LCR_DCBIAS.Text, bad))
+                    value = Functions.StringToSingle(Tbx_LCR_DCBIAS.Text, parsed)
+                    If parsed Then Variable_lib.SetDcBiasLevel(value)
                 End If
         End Select
 
@@ -1491,13 +1500,15 @@ Public Class Form_LCR_Set
         Variable_lib.SetAveNum(Nbx_LCR_AVG.Value)
 
         '--- delay ---
-        Variable_lib.SetTrigDelayTime(Functions.StringToSingle(Tbx_LCR_DELAY.Text, bad))
+        value = Functions.StringToSingle(Tbx_LCR_DELAY.Text, parsed)
+        If parsed Then Variable_lib.SetTrigDelayTime(value)
 
         '--- sync ---
         Variable_lib.SetTrigSync(Cbx_LCR_SYNC.SelectedIndex)
         ' The sync time is sent only when the stored sync state reads ON after SetTrigSync.
         If Variable.trig_sync = Variable._ON Then
-            Variable_lib.SetTrigSyncTime(Functions.StringToSingle(Tbx_LCR_SYNC_TIME.Text, bad))
+            value = Functions.StringToSingle(Tbx_LCR_SYNC_TIME.Text, parsed)
+            If parsed Then Variable_lib.SetTrigSyncTime(value)
         End If
 
         ' The DC group is hidden in transformer mode, so nothing from it is written then.
@@ -1511,11 +1522,13 @@ Public Class Form_LCR_Set
                     Variable_lib.SetLevel_dc(Cbx_LCR_LEVEL_dc.SelectedIndex)
                     ' For models other than IM3590 this sends the fixed kind and value shown by
                     ' InitLevel_dc.
-                    Variable_lib.SetLevelVal_dc(Functions.StringToSingle(Tbx_LCR_LEVEL_dc.Text, bad))
+                    value = Functions.StringToSingle(Tbx_LCR_LEVEL_dc.Text, parsed)
+                    If parsed Then Variable_lib.SetLevelVal_dc(value)
 
                     '--- limit ---
                     Variable_lib.SetLimit_dc(Cbx_LCR_LIMIT_dc.SelectedIndex)
-                    Variable_lib.SetLimitVal_dc(Functions.StringToSingle(Tbx_LCR_LIMIT_dc.Text, bad))
+                    value = Functions.StringToSingle(Tbx_LCR_LIMIT_dc.Text, parsed)
+                    If parsed Then Variable_lib.SetLimitVal_dc(value)
 
                     '--- range ---
                     Variable_lib.SetRangeAuto_dc(Cbx_LCR_RANGE_auto_dc.SelectedIndex)
@@ -1538,7 +1551,8 @@ Public Class Form_LCR_Set
                     Variable_lib.SetDCAdj_dc(Cbx_LCR_DCAdj_dc.SelectedIndex)
 
                     '--- delay ---
-                    Variable_lib.SetTrigDelayTime_dc(Functions.StringToSingle(Tbx_LCR_DELAY_dc.Text, bad))
+                    value = Functions.StringToSingle(Tbx_LCR_DELAY_dc.Text, parsed)
+                    If parsed Then Variable_lib.SetTrigDelayTime_dc(value)
 
                     '--- dc delay ---
                     Variable_lib.SetDcDelay(Tbx_LCR_DCDLY_dc.Text)

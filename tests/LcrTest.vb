@@ -198,23 +198,26 @@ Public Class LcrTest
         Assert.Equal(display, shown)
     End Sub
 
-    ' ConvertExp: a two-digit exponent that is a multiple of 3 becomes its SI prefix; E+00 none.
+    ' ConvertExp: a two-digit exponent that is a multiple of 3 becomes its SI prefix; E+00 none;
+    ' any other exponent stays as it is.
     <Fact>
     Public Sub ConvertExpTurnsExponentsIntoPrefixes()
-        Assert.Equal({"1.2345m", "4.7", "-2.5M", "9.9a", "1.5P", "12.5"},
-                     {ConvertExp("1.2345E-03"), ConvertExp("4.7E+00"), ConvertExp("-2.5E+06"), ConvertExp("9.9E-18"), ConvertExp("1.5E+15"), ConvertExp("12.5")})
+        Assert.Equal({"1.2345m", "4.7", "-2.5M", "9.9a", "1.5P", "12.5", "1.5E-04"},
+                     {ConvertExp("1.2345E-03"), ConvertExp("4.7E+00"), ConvertExp("-2.5E+06"), ConvertExp("9.9E-18"), ConvertExp("1.5E+15"), ConvertExp("12.5"), ConvertExp("1.5E-04")})
     End Sub
 
     ' A frequency the instrument rejects (500 MHz on an IM7581): the error is shown and the old
-    ' frequency stays, on the panel and on the instrument.
+    ' frequency stays, on the panel and on the instrument. An emptied delay box is not written.
     <Fact>
     Public Sub RejectedFrequencyShowsErrorAndKeepsOldValue()
         Dim panel As String = Nothing
         Dim before As Integer = UiThread.Messages.Count
         Using sim As New Instrument("IM7581")
+            Ask(sim, ":TRIG:DEL 0.05;:TRIG:DEL?")
             RunLcr(sim, Sub(f)
                             Dim tm = UiThread.Watch(Of Form_LCR_Set)(Function(s)
                                                                          s.Tbx_LCR_FREQ.Text = "500"
+                                                                         s.Tbx_LCR_DELAY.Text = ""
                                                                          s.Btn_LCR_set_OK.PerformClick()
                                                                          Return True
                                                                      End Function)
@@ -222,7 +225,7 @@ Public Class LcrTest
                             tm.Dispose()
                             panel = f.Tbx_LCR_FREQ.Text
                         End Sub)
-            Assert.Equal("1000000", Ask(sim, ":FREQ?"))
+            Assert.Equal("1000000|0.05", Ask(sim, ":FREQ?") & "|" & Ask(sim, ":TRIG:DEL?"))
         End Using
         Assert.Equal({Global.ImpedanceAnalyzerSampleApplication.My.Resources.ErrSetfreq}, UiThread.Messages.Skip(before))
         Assert.Equal("1.00000MHz", panel)
