@@ -299,9 +299,9 @@ Public Class Functions
 
     ' 値が等しい（計算誤差範囲内）
     Public Shared Function IsEqual(ByVal Value1 As Double, ByVal Value2 As Double) As Boolean
-        ' The tolerance is absolute: 0.1 + 0.2 and 0.3 differ by about 5.6e-17 and count as equal.
-        ' NaN never equals anything.
-        Return Math.Abs(Value1 - Value2) <= 0.0000000000000001
+        ' The tolerance is 1e-16 or one rounding step of the larger value, whichever is larger:
+        ' 0.1 + 0.2 and 0.3 count as equal, and so do 1.1 + 2.2 and 3.3. NaN never equals anything.
+        Return Math.Abs(Value1 - Value2) <= Math.Max(0.0000000000000001, Math.Max(Math.Abs(Value1), Math.Abs(Value2)) * 2.2204460492503131E-16)
     End Function
 
     ' 値が等しい（計算誤差範囲内）
